@@ -59,6 +59,14 @@ Module Module1
     Public Const SWP_NOSIZE As Short = 1
     Public Const SWP_SHOWWINDOW As Short = &H40S
 
+    ''' <summary>
+    ''' The start: opens the database beside the program, then runs the menu until it ends.
+    ''' </summary>
+    Public Sub Main()
+        DB = DAODBEngine_definst.OpenDatabase(Compatibility.VB6.GetPath() & "\KOKU-A-DB4.mdb")
+        Application.Run(MainMenu.DefInstance)
+    End Sub
+
     Public Class VBStrings
         ''' <summary>
         ''' Counts Shift_JIS bytes: a full-width character is 2 and ASCII is 1, so "A重油" gives 5.

@@ -1,0 +1,64 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class MainMenu
+    Inherits BaseForm
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal Disposing As Boolean)
+        If Disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(Disposing)
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+    Public WithEvents LblTitle As System.Windows.Forms.Label
+    Public WithEvents CmdEnd As System.Windows.Forms.Button
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.LblTitle = New System.Windows.Forms.Label()
+        Me.CmdEnd = New System.Windows.Forms.Button()
+        Me.SuspendLayout()
+        '
+        'lblVersion
+        '
+        Me.lblVersion.Location = New System.Drawing.Point(12, 436)
+        Me.lblVersion.Size = New System.Drawing.Size(131, 15)
+        Me.lblVersion.Text = "Version: 4.0"
+        '
+        'LblTitle
+        '
+        Me.LblTitle.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 14.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.LblTitle.Location = New System.Drawing.Point(12, 15)
+        Me.LblTitle.Name = "LblTitle"
+        Me.LblTitle.Size = New System.Drawing.Size(496, 30)
+        Me.LblTitle.TabIndex = 0
+        Me.LblTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+        '
+        'CmdEnd
+        '
+        Me.CmdEnd.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CmdEnd.Location = New System.Drawing.Point(110, 370)
+        Me.CmdEnd.Name = "CmdEnd"
+        Me.CmdEnd.Size = New System.Drawing.Size(300, 40)
+        Me.CmdEnd.TabIndex = 9
+        Me.CmdEnd.Text = "終了"
+        '
+        'MainMenu
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 13.0!)
+        Me.ClientSize = New System.Drawing.Size(520, 460)
+        Me.Controls.Add(Me.LblTitle)
+        Me.Controls.Add(Me.CmdEnd)
+        Me.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.MaximizeBox = False
+        Me.Name = "MainMenu"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "総括表作成支援システム　～メインメニュー～"
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

@@ -1,0 +1,52 @@
+''' <summary>
+''' The program's menu. Each button hides the menu and shows its screen; the screen's own return
+''' shows the menu again.
+''' </summary>
+Friend Class MainMenu
+    Inherits BaseForm
+
+    Private Shared m_vb6FormDefInstance As MainMenu
+    Private Shared m_InitializingDefInstance As Boolean
+
+    Public Sub New()
+        MyBase.New()
+        If m_vb6FormDefInstance Is Nothing Then
+            If m_InitializingDefInstance Then
+                m_vb6FormDefInstance = Me
+            Else
+                Try
+                    'スタートアップ フォームの場合は最初のインスタンスを既定インスタンスにする
+                    If System.Reflection.Assembly.GetExecutingAssembly.EntryPoint.DeclaringType Is Me.GetType Then
+                        m_vb6FormDefInstance = Me
+                    End If
+                Catch
+                End Try
+            End If
+        End If
+        InitializeComponent()
+    End Sub
+
+    Public Shared Property DefInstance() As MainMenu
+        Get
+            If m_vb6FormDefInstance Is Nothing OrElse m_vb6FormDefInstance.IsDisposed Then
+                m_InitializingDefInstance = True
+                m_vb6FormDefInstance = New MainMenu()
+                m_InitializingDefInstance = False
+            End If
+            DefInstance = m_vb6FormDefInstance
+        End Get
+        Set(ByVal Value As MainMenu)
+            m_vb6FormDefInstance = Value
+        End Set
+    End Property
+
+    Private Sub MainMenu_Load(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles MyBase.Load
+        LblTitle.Text = Title
+    End Sub
+
+    Private Sub CmdEnd_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdEnd.Click
+        DB.Close()
+        Application.Exit()
+    End Sub
+
+End Class

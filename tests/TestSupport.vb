@@ -1,0 +1,124 @@
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' What the tests share: a fresh database from the schema, opened as the start opens it, and a
+''' person who answers the program's dialogs.
+''' </summary>
+Module TestSupport
+
+    Public ReadOnly Folder As String = Microsoft.VisualBasic.Compatibility.VB6.GetPath()
+
+    ''' <summary>Makes the database anew from the schema in the program's folder and opens it.</summary>
+    Sub NewDatabase()
+        Try
+            DB.Close()
+        Catch
+        End Try
+        Dim path As String = IO.Path.Combine(Folder, "KOKU-A-DB4.mdb")
+        IO.File.Delete(path)
+        Sqlite(path, IO.File.ReadAllText(IO.Path.Combine(Folder, "KOKU-A-DB4.sql")))
+        DB = DAODBEngine_definst.OpenDatabase(Folder & "\KOKU-A-DB4.mdb")
+    End Sub
+
+    ''' <summary>Runs SQL on a database file with sqlite3.</summary>
+    Sub Sqlite(ByVal path As String, ByVal sql As String)
+        Dim file As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(file, sql)
+        Dim p As Process = Process.Start(New ProcessStartInfo("sqlite3", """" & path & """ "".read " & file & """") With {.UseShellExecute = False})
+        p.WaitForExit()
+        IO.File.Delete(file)
+        Assert.Equal(0, p.ExitCode)
+    End Sub
+
+    ''' <summary>
+    ''' Runs an action while a person answers the dialogs it opens, in turn: "Yes", "No" or "OK"
+    ''' click a message box's button, "file:PATH" picks a file and "folder:PATH" a folder.
+    ''' Returns the captions and texts of the message boxes, as "caption|text".
+    ''' </summary>
+    Function Answering(ByVal action As Action, ByVal ParamArray answers() As String) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim queue As New Queue(Of String)(answers)
+        Dim t As New Timer With {.Interval = 100}
+        AddHandler t.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms
+                    Dim kind As String = f.GetType().Name
+                    If kind = "MessageBoxForm" Then
+                        seen.Add(f.Text & "|" & CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                        Click(f, If(queue.Count > 0 AndAlso Not queue.Peek().Contains(":"), queue.Dequeue(), "OK"))
+                        Exit For
+                    ElseIf kind = "DialogForm" AndAlso queue.Count > 0 Then
+                        Dim a() As String = queue.Dequeue().Split({":"c}, 2)
+                        If a(0) = "file" Then
+                            Find(Of ComboBox)(f, Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = a(1)
+                            Click(f, "Open")
+                        Else
+                            Dim tree As TreeView = Find(Of TreeView)(f, Function(c) True)
+                            Dim node As TreeNode = Nothing
+                            For Each n As TreeNode In tree.Nodes
+                                If n.Text = "My Computer" Then n.Expand() : node = n
+                            Next
+                            For Each n As TreeNode In node.Nodes
+                                If CStr(n.Tag) = "/" Then node = n
+                            Next
+                            For Each part As String In a(1).Split({"/"c}, StringSplitOptions.RemoveEmptyEntries)
+                                node.Expand()
+                                Application.DoEvents()
+                                For Each n As TreeNode In node.Nodes
+                                    If n.Text = part Then node = n : Exit For
+                                Next
+                            Next
+                            tree.SelectedNode = node
+                            Click(f, "OK")
+                        End If
+                        Exit For
+                    End If
+                Next
+            End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+        End Try
+        Return seen
+    End Function
+
+    Function Find(Of T As Control)(ByVal parent As Control, ByVal match As Func(Of T, Boolean)) As T
+        For Each c As Control In parent.Controls
+            If TypeOf c Is T AndAlso match(c) Then Return c
+            Dim inner As T = Find(c, match)
+            If inner IsNot Nothing Then Return inner
+        Next
+        Return Nothing
+    End Function
+
+    Sub Click(ByVal parent As Control, ByVal text As String)
+        Find(Of Button)(parent, Function(b) b.Text = text).PerformClick()
+    End Sub
+
+    ''' <summary>Shows a form as the program does and lets it load.</summary>
+    Function Shown(Of T As Form)(ByVal f As T) As T
+        f.Show()
+        Application.DoEvents()
+        Return f
+    End Function
+
+    ''' <summary>The rows of a query, each row its fields joined by "|".</summary>
+    Function Rows(ByVal sql As String) As List(Of String)
+        Dim l As New List(Of String)
+        Dim rs As DAO.Recordset = DB.OpenRecordset(sql)
+        Do Until rs.EOF
+            Dim v As New List(Of String)
+            For i As Integer = 0 To rs.Fields.Count - 1
+                v.Add(rs.Fields(i).Value.ToString())
+            Next
+            l.Add(String.Join("|", v))
+            rs.MoveNext()
+        Loop
+        Return l
+    End Function
+
+End Module
