@@ -260,22 +260,20 @@ Namespace Global.DAO
         Friend Sub New(ByVal db As Database, ByVal source As String, ByVal params As Parameters)
             Me.db = db
             Dim kind As Object = db.Scalar("SELECT type FROM sqlite_master WHERE name = @p0", source)
-            Dim sql As String
+            Dim cmd As SqliteCommand
             If "table".Equals(kind) Then
                 table = source
-                sql = "SELECT rowid, * FROM [" & source & "]"
+                cmd = New SqliteCommand("SELECT rowid, * FROM [" & source & "]", db.Conn)
             ElseIf "view".Equals(kind) Then
-                sql = "SELECT * FROM [" & source & "]"
+                cmd = New SqliteCommand("SELECT * FROM [" & source & "]", db.Conn)
             Else
-                Dim cmd0 As SqliteCommand = db.Command(source, params)
-                sql = cmd0.CommandText
-                Dim m As Match = Regex.Match(sql, "^\s*SELECT\s.*?\sFROM\s*\(?\s*\[?([^\s\[\]();,]+)\]?\s*\)?\s*(WHERE\b|ORDER\b|;|$)", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
-                If m.Success AndAlso Not Regex.IsMatch(sql, "\b(JOIN|UNION|GROUP)\b", RegexOptions.IgnoreCase) Then
+                cmd = db.Command(source, params)
+                Dim m As Match = Regex.Match(cmd.CommandText, "^\s*SELECT\s.*?\sFROM\s*\(?\s*\[?([^\s\[\]();,]+)\]?\s*\)?\s*(WHERE\b|ORDER\b|;|$)", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+                If m.Success AndAlso Not Regex.IsMatch(cmd.CommandText, "\b(JOIN|UNION|GROUP)\b", RegexOptions.IgnoreCase) Then
                     table = m.Groups(1).Value
-                    sql = Regex.Replace(sql, "^\s*SELECT\s", "SELECT [" & table & "].rowid, ", RegexOptions.IgnoreCase)
+                    cmd.CommandText = Regex.Replace(cmd.CommandText, "^\s*SELECT\s", "SELECT [" & table & "].rowid, ", RegexOptions.IgnoreCase)
                 End If
             End If
-            Dim cmd As SqliteCommand = db.Command(sql, params)
             Using r As SqliteDataReader = cmd.ExecuteReader()
                 Dim first As Integer = If(table Is Nothing, 0, 1)
                 For i As Integer = first To r.FieldCount - 1
