@@ -738,10 +738,10 @@ Public Class F_Main
 
         'ファイル名の形式を一応チェックしておく。
         Dim FileName As String = System.IO.Path.GetFileName(dlg.FileName)
-        ' The file name must start with "KOKU-A-DB" but must not be exactly "KOKU-A-DB.mdb". For
-        ' example, "KOKU-A-DB3.mdb" passes.
+        ' The file name must start with "KOKU-A-DB" but must not be "KOKU-A-DB4.mdb", this version's
+        ' own file. For example, "KOKU-A-DB3.mdb" passes.
         If Mid(FileName, 1, 9) = "KOKU-A-DB" Then
-            If FileName = "KOKU-A-DB.mdb" Then
+            If FileName = "KOKU-A-DB4.mdb" Then
                 'バージョン4.0のデータベースファイルである場合
                 MsgBox("データベースの形式が違います。処理を中止します。")
                 Cursor.Current = cs
@@ -1042,7 +1042,7 @@ Public Class F_Main
         If rs1.EOF = False Then
             While rs1.EOF = False
                 Orikomi = 0
-                If rs2.EOF = False Then
+                If rs2.RecordCount <> 0 Then
                     rs2.MoveFirst()
 
                     While rs2.EOF = False

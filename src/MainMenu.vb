@@ -44,6 +44,12 @@ Friend Class MainMenu
         LblTitle.Text = Title
     End Sub
 
+    Private Sub CmdFMain_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdFMain.Click
+        Dim f As New F_Main
+        f.Show()
+        Me.Hide()
+    End Sub
+
     Private Sub CmdEnd_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdEnd.Click
         DB.Close()
         Application.Exit()

@@ -57,7 +57,7 @@ Module TestSupport
                         Else
                             Dim tree As TreeView = Find(Of TreeView)(f, Function(c) True)
                             Dim node As TreeNode = Nothing
-                            For Each n As TreeNode In tree.Nodes
+                            For Each n As TreeNode In tree.Nodes(0).Nodes
                                 If n.Text = "My Computer" Then n.Expand() : node = n
                             Next
                             For Each n As TreeNode In node.Nodes
