@@ -44,6 +44,11 @@ Friend Class MainMenu
         LblTitle.Text = Title
     End Sub
 
+    Private Sub CmdJList_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdJList.Click
+        J_List.DefInstance.Show()
+        Me.Hide()
+    End Sub
+
     Private Sub CmdEnd_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdEnd.Click
         DB.Close()
         Application.Exit()
