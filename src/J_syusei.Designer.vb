@@ -53,8 +53,8 @@ Partial Class J_syusei
         '
         'lblVersion
         '
-        Me.lblVersion.Location = New System.Drawing.Point(500, 7)
-        Me.lblVersion.Size = New System.Drawing.Size(112, 14)
+        Me.lblVersion.Location = New System.Drawing.Point(480, 7)
+        Me.lblVersion.Size = New System.Drawing.Size(131, 15)
         Me.lblVersion.Text = "Version: 14.0.25420.1"
         '
         '_TxtDetail_1
