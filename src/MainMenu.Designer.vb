@@ -16,12 +16,14 @@ Partial Class MainMenu
     Public WithEvents LblTitle As System.Windows.Forms.Label
     Public WithEvents CmdEnd As System.Windows.Forms.Button
     Public WithEvents CmdFMain As System.Windows.Forms.Button
+    Public WithEvents CmdJList As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.LblTitle = New System.Windows.Forms.Label()
         Me.CmdEnd = New System.Windows.Forms.Button()
         Me.CmdFMain = New System.Windows.Forms.Button()
+        Me.CmdJList = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'lblVersion
@@ -56,6 +58,14 @@ Partial Class MainMenu
         Me.CmdFMain.Size = New System.Drawing.Size(300, 40)
         Me.CmdFMain.TabIndex = 1
         Me.CmdFMain.Text = "データのダウンロード・アップロード"
+        'CmdJList
+        '
+        Me.CmdJList.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CmdJList.Location = New System.Drawing.Point(110, 120)
+        Me.CmdJList.Name = "CmdJList"
+        Me.CmdJList.Size = New System.Drawing.Size(300, 40)
+        Me.CmdJList.TabIndex = 2
+        Me.CmdJList.Text = "事業所情報"
         '
         'MainMenu
         '
@@ -64,6 +74,7 @@ Partial Class MainMenu
         Me.Controls.Add(Me.LblTitle)
         Me.Controls.Add(Me.CmdEnd)
         Me.Controls.Add(Me.CmdFMain)
+        Me.Controls.Add(Me.CmdJList)
         Me.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.MaximizeBox = False
         Me.Name = "MainMenu"

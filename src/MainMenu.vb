@@ -50,6 +50,11 @@ Friend Class MainMenu
         Me.Hide()
     End Sub
 
+    Private Sub CmdJList_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdJList.Click
+        J_List.DefInstance.Show()
+        Me.Hide()
+    End Sub
+
     Private Sub CmdEnd_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdEnd.Click
         DB.Close()
         Application.Exit()
