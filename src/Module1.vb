@@ -67,6 +67,41 @@ Module Module1
         Application.Run(MainMenu.DefInstance)
     End Sub
 
+    '購入者の選択リストの項目は 氏名 & "   " & SEQ_購入者
+    ''' <summary>The part after the three spaces of a list item: its SEQ_購入者.</summary>
+    Public Function GetSEQ(ByVal myItem As String) As String
+        Dim i As Integer = InStrRev(myItem, "   ")
+        If i = 0 Then Return ""
+        Return Mid(myItem, i + 3)
+    End Function
+
+    ''' <summary>The part before the three spaces of a list item: its 氏名.</summary>
+    Public Function GetName(ByVal myItem As String) As String
+        Dim i As Integer = InStrRev(myItem, "   ")
+        If i = 0 Then Return myItem
+        Return Left(myItem, i - 1)
+    End Function
+
+    ''' <summary>
+    ''' The purchasers, deleted-data rows left out, ordered by SEQ_購入者 for "0" and by フリガナ
+    ''' otherwise.
+    ''' </summary>
+    Public Function GetKounyuSQL(ByVal myOrder As String) As String
+        Dim myStr As String
+        myStr = ""
+        myStr = myStr & "SELECT "
+        myStr = myStr & "t_購入者一覧.SEQ_購入者, t_購入者一覧.氏名, t_購入者一覧.所在地, "
+        myStr = myStr & "t_購入者一覧.電話番号, t_購入者一覧.所属農林漁協等組合名, t_購入者一覧.フリガナ "
+        myStr = myStr & "FROM t_購入者一覧 "
+        myStr = myStr & "WHERE (((t_購入者一覧.フリガナ)<>'★削除データのため一時復活')) "
+        If myOrder = "0" Then
+            myStr = myStr & "ORDER BY t_購入者一覧.SEQ_購入者"
+        Else
+            myStr = myStr & "ORDER BY t_購入者一覧.フリガナ"
+        End If
+        Return myStr & ";"
+    End Function
+
     Public Class VBStrings
         ''' <summary>
         ''' Counts Shift_JIS bytes: a full-width character is 2 and ASCII is 1, so "A重油" gives 5.
