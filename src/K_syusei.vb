@@ -242,12 +242,12 @@ Partial Friend Class K_syusei
 					If d1 = 7 Then
 						TxtDetail(3).Text = Mid(rs.Fields(3).Value, 1, d1 - 1)
 						TxtDetail(5).Text = vbNullString
-						TxtDetail(6).Text = Right(rs.Fields(3).Value, 4)
+						TxtDetail(6).Text = VB.Right(rs.Fields(3).Value, 4)
 					Else
 						TxtDetail(3).Text = Mid(rs.Fields(3).Value, 1, d1 - 1)
 						d2 = InStr(d1 + 1, rs.Fields(3).Value, "-")
 						TxtDetail(5).Text = Mid(rs.Fields(3).Value, d1 + 1, d2 - d1 - 1)
-						TxtDetail(6).Text = Right(rs.Fields(3).Value, 4)
+						TxtDetail(6).Text = VB.Right(rs.Fields(3).Value, 4)
 					End If
 
 				Case 0, 1, 2, 4

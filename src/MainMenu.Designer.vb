@@ -15,11 +15,15 @@ Partial Class MainMenu
     Private components As System.ComponentModel.IContainer
     Public WithEvents LblTitle As System.Windows.Forms.Label
     Public WithEvents CmdEnd As System.Windows.Forms.Button
+    Public WithEvents CmdKList As System.Windows.Forms.Button
+    Public WithEvents CmdSHyou As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.LblTitle = New System.Windows.Forms.Label()
         Me.CmdEnd = New System.Windows.Forms.Button()
+        Me.CmdKList = New System.Windows.Forms.Button()
+        Me.CmdSHyou = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'lblVersion
@@ -46,12 +50,32 @@ Partial Class MainMenu
         Me.CmdEnd.TabIndex = 9
         Me.CmdEnd.Text = "終了"
         '
+        'CmdKList
+        '
+        Me.CmdKList.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CmdKList.Location = New System.Drawing.Point(110, 170)
+        Me.CmdKList.Name = "CmdKList"
+        Me.CmdKList.Size = New System.Drawing.Size(300, 40)
+        Me.CmdKList.TabIndex = 3
+        Me.CmdKList.Text = "購入者情報"
+        '
+        'CmdSHyou
+        '
+        Me.CmdSHyou.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CmdSHyou.Location = New System.Drawing.Point(110, 220)
+        Me.CmdSHyou.Name = "CmdSHyou"
+        Me.CmdSHyou.Size = New System.Drawing.Size(300, 40)
+        Me.CmdSHyou.TabIndex = 4
+        Me.CmdSHyou.Text = "総括表の作成"
+        '
         'MainMenu
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 13.0!)
         Me.ClientSize = New System.Drawing.Size(520, 460)
         Me.Controls.Add(Me.LblTitle)
         Me.Controls.Add(Me.CmdEnd)
+        Me.Controls.Add(Me.CmdKList)
+        Me.Controls.Add(Me.CmdSHyou)
         Me.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.MaximizeBox = False
         Me.Name = "MainMenu"

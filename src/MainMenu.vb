@@ -44,6 +44,16 @@ Friend Class MainMenu
         LblTitle.Text = Title
     End Sub
 
+    Private Sub CmdKList_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdKList.Click
+        K_List.DefInstance.Show()
+        Me.Hide()
+    End Sub
+
+    Private Sub CmdSHyou_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdSHyou.Click
+        S_hyou.DefInstance.Show()
+        Me.Hide()
+    End Sub
+
     Private Sub CmdEnd_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdEnd.Click
         DB.Close()
         Application.Exit()
