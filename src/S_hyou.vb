@@ -71,8 +71,13 @@ Partial Friend Class S_hyou
             .Columns.Add("col2", "日付")
             ' K_shinki sets the DataSource of columns 2 and 3 when it adds a purchaser.
             .Columns.Add(New DataGridViewComboBoxColumn With {.Name = "col3", .HeaderText = "購入者番号"})
-            .Columns.Add(New DataGridViewComboBoxColumn With {.Name = "col4", .HeaderText = "購入者", .Width = 260})
+            .Columns.Add(New DataGridViewComboBoxColumn With {.Name = "col4", .HeaderText = "購入者"})
             .Columns.Add("col5", "購入数量（㍑）")
+            .Columns(0).Width = 40
+            .Columns(1).Width = 50
+            .Columns(2).Width = 90
+            .Columns(3).Width = 250
+            .Columns(4).Width = 110
 
             .Columns(0).ReadOnly = True
             .Columns(0).DefaultCellStyle.BackColor = SystemColors.Control
@@ -153,6 +158,7 @@ Partial Friend Class S_hyou
         CmdSave.Enabled = True
         CmdIkkatsu.Enabled = True
         CmdSinki.Enabled = True
+        gvList.Enabled = True
 
         Make_gvList()
     End Sub
@@ -198,28 +204,31 @@ Partial Friend Class S_hyou
         End With
     End Sub
 
-    ''' <summary>Choosing a purchaser by number or by name sets the other column.</summary>
-    Private Sub gvList_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles gvList.CellValueChanged
-        With gvList
-            If e.ColumnIndex = 2 Then
-                For Each myItem As String In DirectCast(.Columns(3), DataGridViewComboBoxColumn).DataSource
-                    If GetSEQ(myItem) = .Item(2, e.RowIndex).Value AndAlso .Item(3, e.RowIndex).Value <> myItem Then
-                        .Item(3, e.RowIndex).Value = myItem
-                    End If
-                Next
-            ElseIf e.ColumnIndex = 3 Then
-                If .Item(2, e.RowIndex).Value <> GetSEQ(.Item(3, e.RowIndex).Value) Then
-                    .Item(2, e.RowIndex).Value = GetSEQ(.Item(3, e.RowIndex).Value)
-                End If
-            End If
-        End With
+    Private Sub gvList_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles gvList.CellBeginEdit
+        ' Mono gives a column's new DataSource only to the cells made after it: the cell takes
+        ' its column's present list.
+        If e.ColumnIndex = 2 Or e.ColumnIndex = 3 Then
+            DirectCast(gvList.Item(e.ColumnIndex, e.RowIndex), DataGridViewComboBoxCell).DataSource = DirectCast(gvList.Columns(e.ColumnIndex), DataGridViewComboBoxColumn).DataSource
+        End If
     End Sub
 
     Private Sub gvList_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles gvList.CellValidating
-        ' The SEQ column of the row always matches its position.
-        If IsNothing(gvList.Item(0, e.RowIndex).Value) OrElse CInt(gvList.Item(0, e.RowIndex).Value) <> e.RowIndex + 1 Then
-            gvList.Item(0, e.RowIndex).Value = e.RowIndex + 1
-        End If
+        With gvList
+            ' The SEQ column of the row always matches its position.
+            If IsNothing(.Item(0, e.RowIndex).Value) OrElse CInt(.Item(0, e.RowIndex).Value) <> e.RowIndex + 1 Then
+                .Item(0, e.RowIndex).Value = e.RowIndex + 1
+            End If
+
+            ' A purchaser chosen by number or by name sets the other column. The choice is still
+            ' the cell's FormattedValue here, and a new row's values read as empty until it ends.
+            If e.ColumnIndex = 2 Then
+                For Each myItem As String In DirectCast(.Columns(3), DataGridViewComboBoxColumn).DataSource
+                    If GetSEQ(myItem) = e.FormattedValue Then .Item(3, e.RowIndex).Value = myItem
+                Next
+            ElseIf e.ColumnIndex = 3 AndAlso e.FormattedValue <> "" Then
+                .Item(2, e.RowIndex).Value = GetSEQ(e.FormattedValue)
+            End If
+        End With
     End Sub
 
     Private Sub gvList_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles gvList.DataError

@@ -17,7 +17,7 @@ Friend Class S_hyou2
             ' grid is rebuilt and switched on again at the end.
             .AllowUserToAddRows = False
 
-            For Each row As DataGridViewRow In .Rows
+            For Each row As DataGridViewRow In .Rows.Cast(Of DataGridViewRow)().ToList()
                 .Rows.Remove(row)
             Next row
         End With
