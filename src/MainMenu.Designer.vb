@@ -17,6 +17,8 @@ Partial Class MainMenu
     Public WithEvents CmdEnd As System.Windows.Forms.Button
     Public WithEvents CmdFMain As System.Windows.Forms.Button
     Public WithEvents CmdJList As System.Windows.Forms.Button
+    Public WithEvents CmdKList As System.Windows.Forms.Button
+    Public WithEvents CmdSHyou As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -24,6 +26,8 @@ Partial Class MainMenu
         Me.CmdEnd = New System.Windows.Forms.Button()
         Me.CmdFMain = New System.Windows.Forms.Button()
         Me.CmdJList = New System.Windows.Forms.Button()
+        Me.CmdKList = New System.Windows.Forms.Button()
+        Me.CmdSHyou = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'lblVersion
@@ -66,6 +70,23 @@ Partial Class MainMenu
         Me.CmdJList.Size = New System.Drawing.Size(300, 40)
         Me.CmdJList.TabIndex = 2
         Me.CmdJList.Text = "事業所情報"
+        'CmdKList
+        '
+        Me.CmdKList.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CmdKList.Location = New System.Drawing.Point(110, 170)
+        Me.CmdKList.Name = "CmdKList"
+        Me.CmdKList.Size = New System.Drawing.Size(300, 40)
+        Me.CmdKList.TabIndex = 3
+        Me.CmdKList.Text = "購入者情報"
+        '
+        'CmdSHyou
+        '
+        Me.CmdSHyou.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CmdSHyou.Location = New System.Drawing.Point(110, 220)
+        Me.CmdSHyou.Name = "CmdSHyou"
+        Me.CmdSHyou.Size = New System.Drawing.Size(300, 40)
+        Me.CmdSHyou.TabIndex = 4
+        Me.CmdSHyou.Text = "総括表の作成"
         '
         'MainMenu
         '
@@ -75,6 +96,8 @@ Partial Class MainMenu
         Me.Controls.Add(Me.CmdEnd)
         Me.Controls.Add(Me.CmdFMain)
         Me.Controls.Add(Me.CmdJList)
+        Me.Controls.Add(Me.CmdKList)
+        Me.Controls.Add(Me.CmdSHyou)
         Me.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.MaximizeBox = False
         Me.Name = "MainMenu"
