@@ -168,7 +168,7 @@ Friend Class S_hyou2
                         rs.Fields("日付").Value = .Item(1, i).Value
                         rs.Fields("購入数量").Value = .Item(2, i).Value
                         rs.Fields("SEQ_購入者").Value = Txtdetail(0).Text
-                        rs.Fields("氏名").Value = CmbKounyu.Text
+                        rs.Fields("氏名").Value = GetName(CmbKounyu.Text)
 
                         rs.Fields("所在地").Value = Txtdetail(2).Text
                         rs.Fields("電話番号").Value = Txtdetail(3).Text
