@@ -6,7 +6,7 @@ CREATE TABLE t_グループ一覧 (グループ番号 INTEGER PRIMARY KEY AUTOIN
 CREATE TABLE t_グループ登録リスト (SEQ_購入者 INTEGER, グループ番号 INTEGER);
 CREATE TABLE t_元売M (Code TEXT, 元売名 TEXT);
 CREATE TABLE t_元号 (年月 DATETIME, 元号 TEXT);
-CREATE TABLE t_総括表一覧 (作成年 TEXT, 作成月 TEXT, 登録番号 TEXT, テーブル名 TEXT, 明細 INTEGER DEFAULT 0, 新旧フラグ BOOLEAN NOT NULL DEFAULT 0);
+CREATE TABLE t_総括表一覧 (作成年 INTEGER, 作成月 INTEGER, 登録番号 TEXT, テーブル名 TEXT, 明細 INTEGER DEFAULT 0, 新旧フラグ BOOLEAN NOT NULL DEFAULT 0);
 CREATE TABLE u_登録番号一覧 (登録番号 TEXT, 名称 TEXT, 所在地 TEXT, 電話番号 TEXT, 系列名 TEXT, 直近供給先 TEXT, 二者三者の別 TEXT);
 CREATE TABLE u_購入者一覧 (氏名 TEXT, 所在地 TEXT, 電話番号 TEXT, 所属農林漁協等組合名 TEXT, フリガナ TEXT);
 CREATE TABLE p_登録番号一覧 (No INTEGER, SEQ_登録番号 INTEGER, 登録番号 TEXT, 名称 TEXT, 所在地 TEXT, 電話番号 TEXT, 系列名 TEXT, 二者三者の別 TEXT, 直近供給先 TEXT);

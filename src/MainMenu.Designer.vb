@@ -15,11 +15,13 @@ Partial Class MainMenu
     Private components As System.ComponentModel.IContainer
     Public WithEvents LblTitle As System.Windows.Forms.Label
     Public WithEvents CmdEnd As System.Windows.Forms.Button
+    Public WithEvents CmdSPrint As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.LblTitle = New System.Windows.Forms.Label()
         Me.CmdEnd = New System.Windows.Forms.Button()
+        Me.CmdSPrint = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'lblVersion
@@ -46,12 +48,22 @@ Partial Class MainMenu
         Me.CmdEnd.TabIndex = 9
         Me.CmdEnd.Text = "終了"
         '
+        'CmdSPrint
+        '
+        Me.CmdSPrint.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CmdSPrint.Location = New System.Drawing.Point(110, 270)
+        Me.CmdSPrint.Name = "CmdSPrint"
+        Me.CmdSPrint.Size = New System.Drawing.Size(300, 40)
+        Me.CmdSPrint.TabIndex = 5
+        Me.CmdSPrint.Text = "総括表の印刷"
+        '
         'MainMenu
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 13.0!)
         Me.ClientSize = New System.Drawing.Size(520, 460)
         Me.Controls.Add(Me.LblTitle)
         Me.Controls.Add(Me.CmdEnd)
+        Me.Controls.Add(Me.CmdSPrint)
         Me.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.MaximizeBox = False
         Me.Name = "MainMenu"

@@ -44,6 +44,11 @@ Friend Class MainMenu
         LblTitle.Text = Title
     End Sub
 
+    ''' <summary>S_print's 戻る only closes it, so it is shown modally and the menu stays.</summary>
+    Private Sub CmdSPrint_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdSPrint.Click
+        S_print.DefInstance.ShowDialog()
+    End Sub
+
     Private Sub CmdEnd_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdEnd.Click
         DB.Close()
         Application.Exit()

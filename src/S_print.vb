@@ -63,9 +63,10 @@ Friend Class S_print
             Exit Sub
         End If
         ' These positions follow the "yyyy年mm月" text built in the Load handler: the year is in
-        ' characters 1-4 and the month in 6-7.
-        myYear = CInt(Mid(ListView1.SelectedItems(0).Text, 1, 4))
-        myMonth = CInt(Mid(ListView1.SelectedItems(0).Text, 6, 2))
+        ' characters 1-4 and the month in 6-7. They are full-width: narrowed first, as Mono's CInt,
+        ' unlike Windows', does not read full-width digits.
+        myYear = CInt(StrConv(Mid(ListView1.SelectedItems(0).Text, 1, 4), VbStrConv.Narrow))
+        myMonth = CInt(StrConv(Mid(ListView1.SelectedItems(0).Text, 6, 2), VbStrConv.Narrow))
         myTouroku = ListView1.SelectedItems(0).SubItems(1).Text
         myJigyousyo = ListView1.SelectedItems(0).SubItems(2).Text
         myTable = ListView1.SelectedItems(0).SubItems(5).Text

@@ -1,0 +1,123 @@
+Imports System.Reflection
+
+Public Class SummaryPrintTests
+
+    ''' <summary>
+    ''' A dealer with its summary sheet of 2026/12 (three rows, 明細 3) and detail sheets 001 (no
+    ''' rows), 003 (two rows) and 004 (past 明細); 002 is missing.
+    ''' </summary>
+    Private Sub MakeSheets()
+        NewDatabase()
+        Environment.CurrentDirectory = Folder
+        Dim detail As String = " (日付 TEXT, SEQ_購入者 INTEGER, 氏名 TEXT, 所在地 TEXT, 電話番号 TEXT, 購入数量 INTEGER);"
+        Sqlite(Folder & "/KOKU-A-DB4.mdb",
+            "INSERT INTO t_登録番号一覧 (登録番号, 名称, 所在地, 系列名, 直近供給先, 二者三者の別) VALUES ('13-0045-07-A', '試験石油', '東京都千代田区1', '元売07', '供給所', '二者');" &
+            "INSERT INTO t_総括表一覧 VALUES ('2026', '12', '13-0045-07-A', 'ts_202612_13-0045-07-A', 3, 0);" &
+            "CREATE TABLE [ts_202612_13-0045-07-A] (日付 TEXT, SEQ_購入者 INTEGER, 氏名 TEXT, 所在地 TEXT, 電話番号 TEXT, 所属農林漁協等組合名 TEXT, 購入数量 INTEGER);" &
+            "INSERT INTO [ts_202612_13-0045-07-A] VALUES ('2026/12/05', 2, '乙', '所2', '2', NULL, 20), ('2026/12/01', 1, '甲', '所1', '1', '組合', 10), ('2026/12/05', 1, '甲', '所1', '1', '組合', 30);" &
+            "CREATE TABLE [ts_202612_13-0045-07-A_001]" & detail &
+            "CREATE TABLE [ts_202612_13-0045-07-A_003]" & detail &
+            "INSERT INTO [ts_202612_13-0045-07-A_003] VALUES ('2026/12/09', 2, '乙', '所2', '2', 7), ('2026/12/08', 1, '甲', '所1', '1', 5);" &
+            "CREATE TABLE [ts_202612_13-0045-07-A_004]" & detail &
+            "INSERT INTO [ts_202612_13-0045-07-A_004] VALUES ('2026/12/10', 1, '甲', '所1', '1', 9);")
+    End Sub
+
+    Private Class [Step]
+        Public Type As Type
+        Public Act As Action(Of Form)
+    End Class
+
+    ''' <summary>A step that acts on a form of type T once it is the form on top.</summary>
+    Private Function Use(Of T As Form)(ByVal act As Action(Of T)) As [Step]
+        Return New [Step] With {.Type = GetType(T), .Act = Sub(f) act(CType(f, T))}
+    End Function
+
+    ''' <summary>
+    ''' Runs an action while a person works the modal forms it opens: each step, in turn, waits
+    ''' until a form of its type is the last one shown, then acts on it. A step that fails, or
+    ''' 20 seconds without one, closes the forms the action opened and fails the test.
+    ''' </summary>
+    Private Sub Working(ByVal action As Action, ByVal ParamArray steps() As [Step])
+        Dim queue As New Queue(Of [Step])(steps)
+        Dim fault As Exception = Nothing
+        Dim ticks As Integer = 0
+        Dim before As Integer = Application.OpenForms.Count
+        Dim t As New Timer With {.Interval = 100}
+        Dim giveUp As Action =
+            Sub()
+                t.Stop()
+                For i As Integer = Application.OpenForms.Count - 1 To before Step -1
+                    Application.OpenForms(i).Close()
+                Next
+            End Sub
+        AddHandler t.Tick,
+            Sub()
+                Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible)
+                ticks += 1
+                If ticks > 200 Then
+                    fault = New TimeoutException("waiting for " & If(queue.Count > 0, queue.Peek().Type.Name, "the end") & " over " & If(top Is Nothing, "", top.Text))
+                    giveUp()
+                ElseIf queue.Count > 0 AndAlso top IsNot Nothing AndAlso top.GetType() Is queue.Peek().Type Then
+                    Dim s As [Step] = queue.Dequeue()
+                    ticks = 0
+                    top.BeginInvoke(
+                        Sub()
+                            Try
+                                s.Act(top)
+                            Catch ex As Exception
+                                fault = ex
+                                giveUp()
+                            End Try
+                        End Sub)
+                End If
+            End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+        End Try
+        If fault IsNot Nothing Then Throw New Exception(fault.Message, fault)
+        Assert.Empty(queue)
+    End Sub
+
+    ''' <summary>The copies in a preview: each REP_TYPE and its number of rows.</summary>
+    Private Function Copies(ByVal preview As String) As String
+        Return String.Concat(preview.Split({vbLf}, StringSplitOptions.None).Where(Function(l) l.StartsWith("（")).
+            GroupBy(Function(l) l.Split(vbTab)(0)).Select(Function(g) g.Key & g.Count()))
+    End Function
+
+    <Fact>
+    Public Sub PrintListsTheSheetsAndPreviewsACopyForEachTickedBox()
+        MakeSheets()
+        Dim listed As String = Nothing, preview As String = Nothing, check As String = Nothing
+        Dim menu As MainMenu = Shown(MainMenu.DefInstance)
+        Working(Sub() menu.CmdSPrint.PerformClick(),
+            Use(Of S_print)(Sub(f)
+                                listed = String.Join("|", f.ListView1.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem)().Take(3).Select(Function(s) s.Text))
+                                f.ListView1.Items(0).Selected = True
+                                f.CmdPrint.PerformClick()
+                            End Sub),
+            Use(Of S_view2)(Sub(f)
+                                preview = f.ReportViewer1.Text
+                                f.cbTest.Checked = True
+                                check = f.ReportViewer1.Text
+                                f.Close()
+                            End Sub),
+            Use(Of S_print)(Sub(f) f.CmdReturn.PerformClick()))
+        Assert.True(menu.Visible)
+        S_print.DefInstance.Dispose()
+        menu.Close()
+
+        Assert.Equal("２０２６年１２月|13-0045-07-A|試験石油", listed)
+        Dim printed As List(Of String) = Rows("SELECT * FROM p_総括表 ORDER BY [Print SEQ]")
+        Assert.Equal(11, printed.Count)
+        Assert.Equal({"1|2026/12/01|甲|所1|1|組合|10", "2|2026/12/05|甲|所1|1|組合|30", "3|2026/12/05|乙|所2|2||20", "4||||||"}, printed.Take(4))
+        Assert.Equal("11||||||", printed(10))
+        Assert.Equal({"13|0045|07|令和８年１２月|令和|元売07|供給所|東京都千代田区1|試験石油"}, Rows("p_総括表ヘッダ"))
+        Assert.Contains("Month: （ 令和８年１２月分 ）", preview)
+        Assert.Equal("（全石協控）11（県石協控）11（元売会社控）11（販売業者控）11", Copies(preview))
+        Assert.Equal("（確認用）11", Copies(check))
+    End Sub
+
+End Class
