@@ -44,9 +44,13 @@ Friend Class MainMenu
         LblTitle.Text = Title
     End Sub
 
-    ''' <summary>S_print's 戻る only closes it, so it is shown modally and the menu stays.</summary>
+    ''' <summary>
+    ''' S_print's 戻る only closes it, so it is shown modally and the menu stays. A closed dialog is
+    ''' only hidden, and its Load would list the sheets again on the next showing: it is disposed.
+    ''' </summary>
     Private Sub CmdSPrint_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdSPrint.Click
         S_print.DefInstance.ShowDialog()
+        S_print.DefInstance.Dispose()
     End Sub
 
     Private Sub CmdEnd_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CmdEnd.Click
