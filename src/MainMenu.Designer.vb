@@ -19,6 +19,7 @@ Partial Class MainMenu
     Public WithEvents CmdJList As System.Windows.Forms.Button
     Public WithEvents CmdKList As System.Windows.Forms.Button
     Public WithEvents CmdSHyou As System.Windows.Forms.Button
+    Public WithEvents CmdSPrint As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
@@ -28,6 +29,7 @@ Partial Class MainMenu
         Me.CmdJList = New System.Windows.Forms.Button()
         Me.CmdKList = New System.Windows.Forms.Button()
         Me.CmdSHyou = New System.Windows.Forms.Button()
+        Me.CmdSPrint = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'lblVersion
@@ -87,6 +89,14 @@ Partial Class MainMenu
         Me.CmdSHyou.Size = New System.Drawing.Size(300, 40)
         Me.CmdSHyou.TabIndex = 4
         Me.CmdSHyou.Text = "総括表の作成"
+        'CmdSPrint
+        '
+        Me.CmdSPrint.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CmdSPrint.Location = New System.Drawing.Point(110, 270)
+        Me.CmdSPrint.Name = "CmdSPrint"
+        Me.CmdSPrint.Size = New System.Drawing.Size(300, 40)
+        Me.CmdSPrint.TabIndex = 5
+        Me.CmdSPrint.Text = "総括表の印刷"
         '
         'MainMenu
         '
@@ -98,6 +108,7 @@ Partial Class MainMenu
         Me.Controls.Add(Me.CmdJList)
         Me.Controls.Add(Me.CmdKList)
         Me.Controls.Add(Me.CmdSHyou)
+        Me.Controls.Add(Me.CmdSPrint)
         Me.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.MaximizeBox = False
         Me.Name = "MainMenu"
