@@ -18,6 +18,24 @@ Public Class S_Group1
 
     End Sub
 
+    ''' <summary>
+    ''' Lists the purchasers of the opener's sheet (S_hyou's gvList), each once: the item is the
+    ''' 購入者番号 and its SubItem the 購入者名.
+    ''' </summary>
+    Private Sub S_Group1_Load(sender As System.Object, e As System.EventArgs)
+
+        Dim mySeq As New List(Of String)
+
+        With CType(Opener, S_hyou).gvList
+            For i As Integer = 0 To .RowCount - 1
+                If .Rows(i).IsNewRow OrElse IsNothing(.Item(2, i).Value) OrElse mySeq.Contains(CStr(.Item(2, i).Value)) Then Continue For
+                mySeq.Add(CStr(.Item(2, i).Value))
+                ListView1.Items.Add(CStr(.Item(2, i).Value)).SubItems.Add(GetName(CStr(.Item(3, i).Value)))
+            Next
+        End With
+
+    End Sub
+
     Private Sub btnCheck_Click(sender As System.Object, e As System.EventArgs) Handles btnCheck.Click
 
         For i As Integer = 0 To ListView1.Items.Count - 1

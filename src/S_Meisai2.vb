@@ -78,6 +78,8 @@ Partial Friend Class S_Meisai2
         myRS.Close()
         myRS = Nothing
 
+        ' Before the first save of a new detail sheet it has no table yet.
+        If myTable2 = "" Then Exit Sub
         ' Fields are read by position: 0 is the date, 1 is the buyer SEQ and 5 is the quantity.
         ' This matches the field order used when CmdSave_Click creates the table, so that order
         ' must not change.

@@ -38,6 +38,9 @@ Partial Class S_hyou
     Public WithEvents CmdSinki As System.Windows.Forms.Button
     Friend WithEvents gvList As System.Windows.Forms.DataGridView
     Public WithEvents CmdIkkatsu As System.Windows.Forms.Button
+    Public WithEvents CmdGroup As System.Windows.Forms.Button
+    Public WithEvents CmdMeisai As System.Windows.Forms.Button
+    Public WithEvents CmdPrint As System.Windows.Forms.Button
     Public WithEvents CmdSave As System.Windows.Forms.Button
     Public WithEvents cmdReturn As System.Windows.Forms.Button
     <System.Diagnostics.DebuggerStepThrough()> _
@@ -61,6 +64,9 @@ Partial Class S_hyou
         Me.CmdSinki = New System.Windows.Forms.Button()
         Me.gvList = New System.Windows.Forms.DataGridView()
         Me.CmdIkkatsu = New System.Windows.Forms.Button()
+        Me.CmdGroup = New System.Windows.Forms.Button()
+        Me.CmdMeisai = New System.Windows.Forms.Button()
+        Me.CmdPrint = New System.Windows.Forms.Button()
         Me.CmdSave = New System.Windows.Forms.Button()
         Me.cmdReturn = New System.Windows.Forms.Button()
         CType(Me.NudYear, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -275,6 +281,42 @@ Partial Class S_hyou
         Me.CmdIkkatsu.Text = "一括入力"
         Me.CmdIkkatsu.UseVisualStyleBackColor = False
         '
+        'CmdGroup
+        '
+        Me.CmdGroup.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.CmdGroup.Enabled = False
+        Me.CmdGroup.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CmdGroup.Location = New System.Drawing.Point(116, 448)
+        Me.CmdGroup.Name = "CmdGroup"
+        Me.CmdGroup.Size = New System.Drawing.Size(120, 30)
+        Me.CmdGroup.TabIndex = 21
+        Me.CmdGroup.Text = "グループの作成"
+        Me.CmdGroup.UseVisualStyleBackColor = False
+        '
+        'CmdMeisai
+        '
+        Me.CmdMeisai.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.CmdMeisai.Enabled = False
+        Me.CmdMeisai.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CmdMeisai.Location = New System.Drawing.Point(242, 448)
+        Me.CmdMeisai.Name = "CmdMeisai"
+        Me.CmdMeisai.Size = New System.Drawing.Size(102, 30)
+        Me.CmdMeisai.TabIndex = 22
+        Me.CmdMeisai.Text = "明細の作成"
+        Me.CmdMeisai.UseVisualStyleBackColor = False
+        '
+        'CmdPrint
+        '
+        Me.CmdPrint.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.CmdPrint.Enabled = False
+        Me.CmdPrint.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CmdPrint.Location = New System.Drawing.Point(350, 448)
+        Me.CmdPrint.Name = "CmdPrint"
+        Me.CmdPrint.Size = New System.Drawing.Size(76, 30)
+        Me.CmdPrint.TabIndex = 23
+        Me.CmdPrint.Text = "印　刷"
+        Me.CmdPrint.UseVisualStyleBackColor = False
+        '
         'CmdSave
         '
         Me.CmdSave.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
@@ -321,6 +363,9 @@ Partial Class S_hyou
         Me.Controls.Add(Me.CmdSinki)
         Me.Controls.Add(Me.gvList)
         Me.Controls.Add(Me.CmdIkkatsu)
+        Me.Controls.Add(Me.CmdGroup)
+        Me.Controls.Add(Me.CmdMeisai)
+        Me.Controls.Add(Me.CmdPrint)
         Me.Controls.Add(Me.CmdSave)
         Me.Controls.Add(Me.cmdReturn)
         Me.MinimizeBox = False

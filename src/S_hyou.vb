@@ -158,6 +158,9 @@ Partial Friend Class S_hyou
         CmdSave.Enabled = True
         CmdIkkatsu.Enabled = True
         CmdSinki.Enabled = True
+        CmdGroup.Enabled = True
+        CmdMeisai.Enabled = True
+        CmdPrint.Enabled = True
         gvList.Enabled = True
 
         Make_gvList()
@@ -379,6 +382,51 @@ Partial Friend Class S_hyou
         ' K_shinki refreshes this form's purchaser lists when myForm holds its name.
         myForm = Me.Name
         K_shinki.DefInstance.Show()
+    End Sub
+
+    ''' <summary>A group of the sheet's purchasers (S_Group1); CmbGroup then offers it.</summary>
+    Private Sub CmdGroup_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdGroup.Click
+        Dim rs As DAO.Recordset
+        Dim frm As New S_Group1
+
+        frm.Opener = Me
+        frm.ShowDialog()
+
+        rs = DB.OpenRecordset("t_グループ一覧")
+        CmbGroup.Items.Clear()
+        CmbGroup.Items.Add("")
+        Do While Not rs.EOF
+            CmbGroup.Items.Add(rs.Fields(1).Value)
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        rs = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' A new detail sheet of this sheet (S_Meisai2): its first save makes the table and counts it
+    ''' in myMeisai, which is then written into the sheet's 明細.
+    ''' </summary>
+    Private Sub CmdMeisai_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdMeisai.Click
+        Dim qd As DAO.QueryDef
+        Dim frm As New S_Meisai2
+
+        myTable2 = ""
+        frm.ShowDialog()
+
+        qd = DB.CreateQueryDef("", "PARAMETERS pMeisai Short, pTable Text; UPDATE t_総括表一覧 SET 明細 = [pMeisai] WHERE テーブル名 = [pTable];")
+        qd.Parameters("pMeisai").Value = myMeisai
+        qd.Parameters("pTable").Value = myTable
+        qd.Execute()
+    End Sub
+
+    ''' <summary>The open sheet's preview (S_view1), from the print tables as S_print fills them.</summary>
+    Private Sub CmdPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdPrint.Click
+        Dim frm As S_view1
+
+        If Not S_print.Make_PrintTables() Then Exit Sub
+        frm = New S_view1
+        frm.ShowDialog()
     End Sub
 
     Private Sub CmdReturn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReturn.Click

@@ -48,14 +48,6 @@ Friend Class S_print
 
     Private Sub CmdPrint_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdPrint.Click
 
-        Dim SW_Data As DAO.Recordset
-        Dim DR_Data As DAO.Recordset
-        Dim Gengo_Data As DAO.Recordset
-        Dim Drow As Short
-        Dim Xrow As Short
-        Dim Mod11 As Short
-        Dim Yymm As Date
-        Dim Gengo As String
         Dim S_view2Frm As S_view2
 
         If ListView1.SelectedItems.Count = 0 Then
@@ -75,6 +67,30 @@ Friend Class S_print
         ' eighth value added in the Load handler.
         myNewOldFlag = CBool(ListView1.SelectedItems(0).SubItems(7).Text)
 
+        If Not Make_PrintTables() Then Exit Sub
+
+        ' The preview is opened modally only after both print tables have been filled and their
+        ' recordsets closed.
+        S_view2Frm = New S_view2
+        S_view2Frm.ShowDialog()
+
+    End Sub
+
+    ''' <summary>
+    ''' Fills p_総括表 and p_総括表ヘッダ for the sheet of myTable, myTouroku, myYear, myMonth and
+    ''' myNewOldFlag (S_print's 印刷 and S_hyou's 印刷). False when the sheet has no rows.
+    ''' </summary>
+    Friend Shared Function Make_PrintTables() As Boolean
+
+        Dim SW_Data As DAO.Recordset
+        Dim DR_Data As DAO.Recordset
+        Dim Gengo_Data As DAO.Recordset
+        Dim Drow As Short
+        Dim Xrow As Short
+        Dim Mod11 As Short
+        Dim Yymm As Date
+        Dim Gengo As String
+
         '印刷用テーブル空に
         DB.Execute("DELETE * FROM p_総括表;")
         SW_Data = DB.OpenRecordset("p_総括表")
@@ -89,7 +105,7 @@ Friend Class S_print
             MsgBox("データがありません。", , "印刷エラー")
             DR_Data.Close()
             DR_Data = Nothing
-            Exit Sub
+            Return False
         End If
 
         '印刷用テーブルに追加
@@ -172,12 +188,8 @@ Friend Class S_print
         SW_Data = Nothing
         DR_Data = Nothing
 
-        ' The preview is opened modally only after both print tables have been filled and their
-        ' recordsets closed.
-        S_view2Frm = New S_view2
-        S_view2Frm.ShowDialog()
-
-    End Sub
+        Return True
+    End Function
 
     Private Sub CmdReturn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdReturn.Click
 

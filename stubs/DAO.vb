@@ -364,6 +364,8 @@ Namespace Global.DAO
             For i As Integer = 0 To buffer.Length - 1
                 If changed(i) Then
                     cols.Add("[" & Fields(i).Name & "]")
+                    ' Jet keeps a Date put into a TEXT column as VB's text of it (CStr: 2026/12/05).
+                    If TypeOf buffer(i) Is Date AndAlso "TEXT".Equals(db.Scalar("SELECT upper(type) FROM pragma_table_info(@p0) WHERE name = @p1", table, Fields(i).Name)) Then buffer(i) = CStr(buffer(i))
                     cmd.Parameters.AddWithValue("@v" & cols.Count, buffer(i))
                 End If
             Next

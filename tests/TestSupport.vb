@@ -121,4 +121,69 @@ Module TestSupport
         Return l
     End Function
 
+    Class [Step]
+        Public Type As Type
+        Public Act As Action(Of Form)
+    End Class
+
+    ''' <summary>A step that acts on a form of type T once it is the form on top.</summary>
+    Function Use(Of T As Form)(ByVal act As Action(Of T)) As [Step]
+        Return New [Step] With {.Type = GetType(T), .Act = Sub(f) act(CType(f, T))}
+    End Function
+
+    ''' <summary>
+    ''' Runs an action while a person works the modal forms it opens: each step, in turn, waits
+    ''' until a form of its type is the last one shown, then acts on it. A step that fails, or
+    ''' 20 seconds without one, closes the forms the action opened and fails the test.
+    ''' </summary>
+    Sub Working(ByVal action As Action, ByVal ParamArray steps() As [Step])
+        Dim queue As New Queue(Of [Step])(steps)
+        Dim fault As Exception = Nothing
+        Dim ticks As Integer = 0
+        Dim before As Integer = Application.OpenForms.Count
+        Dim t As New Timer With {.Interval = 100}
+        Dim giveUp As Action =
+            Sub()
+                t.Stop()
+                For i As Integer = Application.OpenForms.Count - 1 To before Step -1
+                    Application.OpenForms(i).Close()
+                Next
+            End Sub
+        AddHandler t.Tick,
+            Sub()
+                Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible)
+                ticks += 1
+                If ticks > 200 Then
+                    fault = New TimeoutException("waiting for " & If(queue.Count > 0, queue.Peek().Type.Name, "the end") & " over " & If(top Is Nothing, "", top.Text))
+                    giveUp()
+                ElseIf queue.Count > 0 AndAlso top IsNot Nothing AndAlso top.GetType() Is queue.Peek().Type Then
+                    Dim s As [Step] = queue.Dequeue()
+                    ticks = 0
+                    top.BeginInvoke(
+                        Sub()
+                            Try
+                                s.Act(top)
+                            Catch ex As Exception
+                                fault = ex
+                                giveUp()
+                            End Try
+                        End Sub)
+                End If
+            End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+        End Try
+        If fault IsNot Nothing Then Throw New Exception(fault.Message, fault)
+        Assert.Empty(queue)
+    End Sub
+
+    ''' <summary>The copies in a preview: each REP_TYPE and its number of rows.</summary>
+    Function Copies(ByVal preview As String) As String
+        Return String.Concat(preview.Split({vbLf}, StringSplitOptions.None).Where(Function(l) l.StartsWith("（")).
+            GroupBy(Function(l) l.Split(vbTab)(0)).Select(Function(g) g.Key & g.Count()))
+    End Function
+
 End Module
