@@ -19,8 +19,12 @@ Public Class CalendarCell
     End Sub
 
     Public Overrides Sub InitializeEditingControl(ByVal rowIndex As Integer, ByVal initialFormattedValue As Object, ByVal dataGridViewCellStyle As DataGridViewCellStyle)
-        MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
+        ' Mono's text box cell puts a text box of its own in place of the editing control: there
+        ' the base is left out.
+        If Type.GetType("Mono.Runtime") Is Nothing Then MyBase.InitializeEditingControl(rowIndex, initialFormattedValue, dataGridViewCellStyle)
         Dim ctl As CalendarEditingControl = CType(DataGridView.EditingControl, CalendarEditingControl)
+        ' Mono's grid names itself to the control only after this; OnValueChanged needs it now.
+        ctl.EditingControlDataGridView = DataGridView
         ' 未入力のセルは今日の日付から選ぶ
         If IsDate(Me.Value) Then ctl.Value = CDate(Me.Value) Else ctl.Value = Today
     End Sub

@@ -66,7 +66,12 @@ Public Class SummarySheetToolsTests
         Working(Sub() f.CmdMeisai.PerformClick(),
             Use(Of S_Meisai2)(Sub(m)
                                   m.CmbKounyu.SelectedItem = "甲   1"
-                                  m.gvList.Rows.Add(1, New Date(2026, 12, 5), 30)
+                                  ' The first date is picked in the date column's calendar, as a person does.
+                                  m.gvList.CurrentCell = m.gvList.Item(1, 0)
+                                  m.gvList.BeginEdit(True)
+                                  CType(m.gvList.EditingControl, DateTimePicker).Value = New Date(2026, 12, 5)
+                                  m.gvList.EndEdit()
+                                  m.gvList.Item(2, 0).Value = 30
                                   m.gvList.Rows.Add(2, New Date(2026, 12, 12), 15)
                                   Answering(Sub() m.CmdSave.PerformClick(), "Yes", "OK")
                                   m.CmbKounyu.SelectedItem = "乙   2"
