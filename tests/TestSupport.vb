@@ -16,6 +16,9 @@ Module TestSupport
             DB.Close()
         Catch
         End Try
+        ' A person's machine has a desktop: Mono's file dialog falls back to it when the folder it
+        ' last showed is gone.
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         Dim path As String = IO.Path.Combine(Folder, "KOKU-A-DB4.mdb")
         IO.File.Delete(path)
         Sqlite(path, IO.File.ReadAllText(IO.Path.Combine(Folder, "KOKU-A-DB4.sql")))
