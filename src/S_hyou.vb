@@ -53,15 +53,9 @@ Partial Friend Class S_hyou
             rs.MoveNext()
         Loop
         rs.Close()
-
-        rs = DB.OpenRecordset("t_グループ一覧")
-        CmbGroup.Items.Add("")
-        Do While Not rs.EOF
-            CmbGroup.Items.Add(rs.Fields(1).Value)
-            rs.MoveNext()
-        Loop
-        rs.Close()
         rs = Nothing
+
+        Make_CmbGroup()
 
         NudYear.Value = Today.Year
         NudMonth.Value = Today.Month
@@ -386,11 +380,17 @@ Partial Friend Class S_hyou
 
     ''' <summary>A group of the sheet's purchasers (S_Group1); CmbGroup then offers it.</summary>
     Private Sub CmdGroup_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdGroup.Click
-        Dim rs As DAO.Recordset
         Dim frm As New S_Group1
 
         frm.Opener = Me
         frm.ShowDialog()
+
+        Make_CmbGroup()
+    End Sub
+
+    ''' <summary>CmbGroup: a blank entry, then t_グループ一覧's names.</summary>
+    Private Sub Make_CmbGroup()
+        Dim rs As DAO.Recordset
 
         rs = DB.OpenRecordset("t_グループ一覧")
         CmbGroup.Items.Clear()
