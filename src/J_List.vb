@@ -96,7 +96,7 @@ Friend Class J_List
                         Case 2
                             '名称は30桁まで
                             Rs.Fields(j + 1).Value = Mid(Trim(.Item(j, i).Value), 1, 30)
-                        Case 4
+                        Case 3
                             '所在地は前半は44桁まで
                             Rs.Fields(j + 1).Value = Mid(Trim(.Item(j, i).Value), 1, 44)
                         Case 7
@@ -188,7 +188,7 @@ Friend Class J_List
     End Sub
 
     Private Sub gvList_DoubleClick(sender As Object, e As EventArgs) Handles gvList.DoubleClick
-        cmdDetail.PerformClick()
+        BeginInvoke(New MethodInvoker(AddressOf cmdDetail.PerformClick))
     End Sub
 
     <System.Security.Permissions.SecurityPermission(System.Security.Permissions.SecurityAction.Demand, Flags:=System.Security.Permissions.SecurityPermissionFlag.UnmanagedCode)>

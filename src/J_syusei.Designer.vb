@@ -28,6 +28,7 @@ Partial Class J_syusei
     Public WithEvents Label2 As System.Windows.Forms.Label
     Private WithEvents CmdUpdate As System.Windows.Forms.Button
     Private WithEvents cmdReturn As System.Windows.Forms.Button
+    Private WithEvents CmdDelete As System.Windows.Forms.Button
     'メモ: 以下のプロシージャは Windows フォーム デザイナで必要です。
     'Windows フォーム デザイナを使用して変更できます。  
     'コード エディタを使って変更しないでください。
@@ -49,6 +50,7 @@ Partial Class J_syusei
         Me.Label2 = New System.Windows.Forms.Label()
         Me.CmdUpdate = New System.Windows.Forms.Button()
         Me.cmdReturn = New System.Windows.Forms.Button()
+        Me.CmdDelete = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'lblVersion
@@ -193,6 +195,15 @@ Partial Class J_syusei
         Me.cmdReturn.TabIndex = 8
         Me.cmdReturn.Text = "戻　　る"
         '
+        'CmdDelete
+        '
+        Me.CmdDelete.Font = New System.Drawing.Font("ＭＳ ゴシック", 11.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.CmdDelete.Location = New System.Drawing.Point(260, 290)
+        Me.CmdDelete.Name = "CmdDelete"
+        Me.CmdDelete.Size = New System.Drawing.Size(104, 31)
+        Me.CmdDelete.TabIndex = 9
+        Me.CmdDelete.Text = "削　　除"
+        '
         'J_syusei
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
@@ -212,6 +223,7 @@ Partial Class J_syusei
         Me.Controls.Add(Me.Label2)
         Me.Controls.Add(Me.CmdUpdate)
         Me.Controls.Add(Me.cmdReturn)
+        Me.Controls.Add(Me.CmdDelete)
         Me.MinimizeBox = False
         Me.Name = "J_syusei"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen

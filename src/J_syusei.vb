@@ -91,6 +91,20 @@ Friend Class J_syusei
         Me.Close()
     End Sub
 
+    Private Sub CmdDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdDelete.Click
+        Dim qd As DAO.QueryDef
+
+        If MsgBox("表示されている事業所を削除します。" & vbLf & "よろしいですか？", MsgBoxStyle.YesNo, "事業所情報の削除") = MsgBoxResult.No Then Exit Sub
+
+        qd = DB.CreateQueryDef("", "PARAMETERS pSeq Long; DELETE * FROM t_登録番号一覧 WHERE t_登録番号一覧.SEQ_登録番号=[pSeq];")
+        qd.Parameters("pSeq").Value = SSNo
+        qd.Execute()
+        qd = Nothing
+
+        MsgBox("事業所情報の削除が終了しました。" & vbCr & "事業所一覧に戻ります。")
+        Me.Close()
+    End Sub
+
     Private Sub CmdReturn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReturn.Click
         Me.Close()
     End Sub

@@ -176,7 +176,7 @@ Partial Friend Class K_List
     ''' <remarks></remarks>
     Private Sub gvList_DoubleClick(sender As Object, e As EventArgs) Handles gvList.DoubleClick
         ' Double-click takes the 修正 path, including its empty-grid check.
-        Me.CmdDetail.PerformClick()
+        BeginInvoke(New MethodInvoker(AddressOf Me.CmdDetail.PerformClick))
     End Sub
 
 

@@ -113,8 +113,40 @@ Public Class DealerTests
     End Sub
 
     <Fact>
+    Public Sub DeleteAsksFirstAndRemovesTheDealerFromTheList()
+        Dim l As J_List = OpenList({"01-2345-07-1-A", "甲", "False"}, {"01-2345-07-2-A", "乙", "False"})
+        l.gvList.CurrentCell = l.gvList.Item(1, 0)
+        Click(l, "修正／削除")
+        Dim f As J_syusei = J_syusei.DefInstance
+        Assert.Equal({"事業所情報の削除|表示されている事業所を削除します。" & vbLf & "よろしいですか？"}, Answering(Sub() Click(f, "削　　除"), "No"))
+        Assert.False(f.IsDisposed)
+        Assert.Equal(2, Rows("SELECT * FROM t_登録番号一覧;").Count)
+        Answering(Sub() Click(f, "削　　除"), "Yes", "OK")
+        Assert.True(f.IsDisposed)
+        Assert.Equal({"01-2345-07-2-A"}, Rows("SELECT 登録番号 FROM t_登録番号一覧;"))
+        Assert.Equal({"2|01-2345-07-2-A|乙"}, Grid())
+    End Sub
+
+    <Fact>
+    Public Sub DoubleClickOpensTheRowAndTheListComesBack()
+        Dim l As J_List = OpenList({"01-2345-07-1-A", "甲", "False"}, {"01-2345-07-2-A", "乙", "False"})
+        l.gvList.CurrentCell = l.gvList.Item(2, 1)
+        GetType(DataGridView).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(l.gvList, {EventArgs.Empty})
+        Application.DoEvents()
+        Dim f As J_syusei = J_syusei.DefInstance
+        Assert.True(f.Visible)
+        Assert.Equal("乙", f.Controls("_TxtDetail_2").Text)
+        Click(f, "戻　　る")
+        Assert.True(J_List.DefInstance.Visible)
+        Assert.Equal(2, Grid().Count)
+    End Sub
+
+    <Fact>
     Public Sub PrintFillsTheTableAndPreviewsItsRows()
         Dim l As J_List = OpenList({"01-2345-07-1-A", "甲", "False"}, {"01-2345-08-2", "乙", "True"}, {"01-2345-07-3", "丙", "False"})
+        DB.Execute("UPDATE t_登録番号一覧 SET 所在地 = '" & New String("所"c, 47) & "' WHERE 名称 = '丙';")
+        l.Close()
+        l = Shown(J_List.DefInstance)
         Dim preview As String = Nothing
         Dim t As New Timer With {.Interval = 100}
         AddHandler t.Tick,
@@ -129,7 +161,7 @@ Public Class DealerTests
         Environment.CurrentDirectory = Folder
         t.Start()
         Click(l, "印刷")
-        Dim lines As New List(Of String) From {"1|1|01-2345-07-1-A|甲|所在地|011-111-1111|元売07|三者|供給先", "2|3|01-2345-07-3|丙|所在地|011-111-1111|元売07|三者|供給先"}
+        Dim lines As New List(Of String) From {"1|1|01-2345-07-1-A|甲|所在地|011-111-1111|元売07|三者|供給先", "2|3|01-2345-07-3|丙|" & New String("所"c, 44) & "|011-111-1111|元売07|三者|供給先"}
         Assert.Equal(lines, Rows("SELECT * FROM p_登録番号一覧;"))
         lines.Insert(0, "No|SEQ_登録番号|登録番号|名称|所在地|電話番号|系列名|二者三者の別|直近供給先")
         Assert.Equal(lines.ToArray(), preview.Replace(vbTab, "|").Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries))

@@ -132,6 +132,22 @@ Public Class PurchaserTests
     End Sub
 
     <Fact>
+    Public Sub KListDoubleClickOpensTheRowAndTheListComesBack()
+        Seed()
+        MainMenu.DefInstance.CmdKList.PerformClick()
+        Dim list As K_List = Shown(K_List.DefInstance)
+        list.gvList.CurrentCell = list.gvList.Item(1, 1)
+        GetType(DataGridView).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list.gvList, {EventArgs.Empty})
+        Application.DoEvents()
+        Dim f As K_syusei = K_syusei.DefInstance
+        Assert.True(f.Visible)
+        Assert.Equal("佐藤花子", f.TxtDetail(1).Text)
+        Click(f, "戻　　る")
+        Assert.True(K_List.DefInstance.Visible)
+        CloseAll()
+    End Sub
+
+    <Fact>
     Public Sub PrintPreviewsTheList()
         Seed()
         Environment.CurrentDirectory = Folder
