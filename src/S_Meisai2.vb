@@ -394,7 +394,7 @@ Partial Friend Class S_Meisai2
         If e.ColumnIndex <> 2 Then Exit Sub
 
         ' An empty quantity is allowed while editing; CmdSave_Click reports it later.
-        If e.FormattedValue = "" Then Exit Sub
+        If Convert.ToString(e.FormattedValue) = "" Then Exit Sub
 
         With gvList
 

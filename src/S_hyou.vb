@@ -384,6 +384,7 @@ Partial Friend Class S_hyou
 
         frm.Opener = Me
         frm.ShowDialog()
+        frm.Dispose()
 
         Make_CmbGroup()
     End Sub
@@ -413,6 +414,7 @@ Partial Friend Class S_hyou
 
         myTable2 = ""
         frm.ShowDialog()
+        frm.Dispose()
 
         qd = DB.CreateQueryDef("", "PARAMETERS pMeisai Short, pTable Text; UPDATE t_総括表一覧 SET 明細 = [pMeisai] WHERE テーブル名 = [pTable];")
         qd.Parameters("pMeisai").Value = myMeisai
@@ -427,6 +429,7 @@ Partial Friend Class S_hyou
         If Not S_print.Make_PrintTables() Then Exit Sub
         frm = New S_view1
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub CmdReturn_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdReturn.Click

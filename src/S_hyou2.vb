@@ -441,7 +441,7 @@ Friend Class S_hyou2
 
                     If IsNothing(e.FormattedValue) Then
                         Exit Sub
-                    ElseIf e.FormattedValue = "" Then
+                    ElseIf Convert.ToString(e.FormattedValue) = "" Then
                         Exit Sub
                     End If
 
@@ -505,7 +505,7 @@ Friend Class S_hyou2
 
                     If IsNothing(e.FormattedValue) Then
                         Exit Sub
-                    ElseIf e.FormattedValue = "" Then
+                    ElseIf Convert.ToString(e.FormattedValue) = "" Then
                         Exit Sub
                     End If
 

@@ -272,6 +272,32 @@ Public Class PurchaserTests
     End Sub
 
     <Fact>
+    Public Sub IkkatsuSavesACorrectedLoadedRowAndRefusesAWrongDayOrQuantity()
+        Seed()
+        OpenSheet().CmdIkkatsu.PerformClick()
+        Dim h As S_hyou2 = Shown(S_hyou2.DefInstance)
+        h.CmbKounyu.SelectedItem = "山田太郎   1"
+        h.gvList.Rows.Add(1, 3, 150)
+        Answering(Sub() h.CmdSave.PerformClick(), "Yes", "OK")
+        h.CmbKounyu.SelectedItem = "佐藤花子   2"
+        h.CmbKounyu.SelectedItem = "山田太郎   1"
+        Dim typed As List(Of String) = Answering(Sub()
+                                                     Typing(h.gvList, 1, "30")
+                                                     Typing(h.gvList, 2, "1.5")
+                                                     Assert.Equal("1|3|150", Grid(h.gvList)(0))
+                                                     Typing(h.gvList, 2, "160")
+                                                 End Sub)
+        ' Mono parses the typed text before CellValidating, so 1.5 is refused by the DataError handler, without a message.
+        Assert.Equal({"入力エラー|日付が間違っています。ご確認ください。"}, typed)
+        Answering(Sub() h.CmdSave.PerformClick(), "Yes", "OK")
+        Assert.Equal({"3|160"}, Rows("SELECT 日付, 購入数量 FROM " & Sheet))
+        h.CmbKounyu.SelectedItem = "佐藤花子   2"
+        h.CmbKounyu.SelectedItem = "山田太郎   1"
+        Assert.Equal({"1|3|160"}, Grid(h.gvList))
+        CloseAll()
+    End Sub
+
+    <Fact>
     Public Sub NewPurchaserFromSHyouAndSHyou2JoinsTheirLists()
         Seed()
         Dim f As S_hyou = OpenSheet()

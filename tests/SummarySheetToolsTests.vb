@@ -87,6 +87,33 @@ Public Class SummarySheetToolsTests
     End Sub
 
     <Fact>
+    Public Sub MeisaiSavesACorrectedLoadedRow()
+        Dim f As S_hyou = OpenSheet()
+        Dim refused, reread As String
+        Working(Sub() f.CmdMeisai.PerformClick(),
+            Use(Of S_Meisai2)(Sub(m)
+                                  m.CmbKounyu.SelectedItem = "甲   1"
+                                  m.gvList.Rows.Add(1, New Date(2026, 12, 5), 45)
+                                  Answering(Sub() m.CmdSave.PerformClick(), "Yes", "OK")
+                                  m.CmbKounyu.SelectedItem = "乙   2"
+                                  m.CmbKounyu.SelectedItem = "甲   1"
+                                  Typing(m.gvList, 2, "4.5")
+                                  refused = m.gvList.Item(2, 0).Value
+                                  Typing(m.gvList, 2, "40")
+                                  Answering(Sub() m.CmdSave.PerformClick(), "Yes", "OK")
+                                  m.CmbKounyu.SelectedItem = "乙   2"
+                                  m.CmbKounyu.SelectedItem = "甲   1"
+                                  reread = m.gvList.Item(2, 0).Value & "," & m.LblKei.Text
+                                  Answering(Sub() m.cmdReturn.PerformClick(), "Yes")
+                              End Sub))
+
+        Assert.Equal("45", refused)
+        Assert.Equal({"2026/12/05|1|甲|所1|1|40"}, Rows("ts_202612_13-0045-07-A_001"))
+        Assert.Equal("40,40", reread)
+        CloseAll()
+    End Sub
+
+    <Fact>
     Public Sub PrintPreviewsTheOpenSheetOneCopyForEachTickedBoxAndRefusesAnEmptySheet()
         Dim f As S_hyou = OpenSheet(11)
         Dim seen As List(Of String) = Answering(Sub() Working(Sub() f.CmdPrint.PerformClick()), "OK")

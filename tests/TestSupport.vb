@@ -109,6 +109,15 @@ Module TestSupport
         Return f
     End Function
 
+    ''' <summary>Types text into a cell of the first row as a person does, and leaves the cell.</summary>
+    Sub Typing(ByVal g As DataGridView, ByVal column As Integer, ByVal text As String)
+        g.CurrentCell = g.Item(column, 0)
+        g.BeginEdit(True)
+        g.EditingControl.Text = text
+        g.CurrentCell = g.Item(0, 0)
+        g.CancelEdit()
+    End Sub
+
     ''' <summary>The rows of a query, each row its fields joined by "|".</summary>
     Function Rows(ByVal sql As String) As List(Of String)
         Dim l As New List(Of String)
