@@ -131,7 +131,7 @@ Public Class DealerTests
     Public Sub DoubleClickOpensTheRowAndTheListComesBack()
         Dim l As J_List = OpenList({"01-2345-07-1-A", "甲", "False"}, {"01-2345-07-2-A", "乙", "False"})
         l.gvList.CurrentCell = l.gvList.Item(2, 1)
-        GetType(DataGridView).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(l.gvList, {EventArgs.Empty})
+        DoubleClick(l.gvList)
         Application.DoEvents()
         Dim f As J_syusei = J_syusei.DefInstance
         Assert.True(f.Visible)

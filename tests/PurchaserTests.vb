@@ -137,7 +137,7 @@ Public Class PurchaserTests
         MainMenu.DefInstance.CmdKList.PerformClick()
         Dim list As K_List = Shown(K_List.DefInstance)
         list.gvList.CurrentCell = list.gvList.Item(1, 1)
-        GetType(DataGridView).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(list.gvList, {EventArgs.Empty})
+        DoubleClick(list.gvList)
         Application.DoEvents()
         Dim f As K_syusei = K_syusei.DefInstance
         Assert.True(f.Visible)

@@ -109,6 +109,11 @@ Module TestSupport
         Return f
     End Function
 
+    ''' <summary>Double-clicks a grid as the mouse does, through the grid's own OnDoubleClick.</summary>
+    Sub DoubleClick(ByVal g As DataGridView)
+        GetType(DataGridView).GetMethod("OnDoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {EventArgs.Empty})
+    End Sub
+
     ''' <summary>Types text into a cell of the first row as a person does, and leaves the cell.</summary>
     Sub Typing(ByVal g As DataGridView, ByVal column As Integer, ByVal text As String)
         g.CurrentCell = g.Item(column, 0)
