@@ -334,7 +334,7 @@ Public Class F_Main
                 '変数iのカウントだけで使う。
             Else
                 '2行目以降を読む
-                Dim temp() As String = str.Split(","c)
+                Dim temp() As String = (New FileIO.TextFieldParser(New System.IO.StringReader(str)) With {.Delimiters = {","}}).ReadFields()
                 Dim temp2(5) As String
 
                 ' An empty cell leaves the slot as Nothing. Len and Mid treat it as "", so the
@@ -367,20 +367,23 @@ Public Class F_Main
                     Mid(temp2(0), 11, 1) <> "-" Then
                     MsgBox("このデータは事業所情報ですか？" & Chr(13) & "登録番号が規定の形式ではありません。" & Chr(13) & "ご確認ください。" & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "登録番号エラー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
                 '1番目のエラー
-                If CInt(Mid(temp2(0), 1, 2)) < 1 Or CInt(Mid(temp2(0), 1, 2)) > 47 Then
+                If Not IsNumeric(Mid(temp2(0), 1, 2)) OrElse (CInt(Mid(temp2(0), 1, 2)) < 1 Or CInt(Mid(temp2(0), 1, 2)) > 47) Then
                     MsgBox("このデータは事業所情報ですか？" & Chr(13) & "登録番号（県コード）の数値が違います。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "登録番号（県コード）エラー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
                 '2番目のエラー
-                If CInt(Mid(temp2(0), 9, 2)) < 1 Or CInt(Mid(temp2(0), 9, 2)) > 15 Or CInt(Mid(temp2(0), 9, 2)) = 9 Or CInt(Mid(temp2(0), 9, 2)) = 12 Then
+                If Not IsNumeric(Mid(temp2(0), 9, 2)) OrElse (CInt(Mid(temp2(0), 9, 2)) < 1 Or CInt(Mid(temp2(0), 9, 2)) > 15 Or CInt(Mid(temp2(0), 9, 2)) = 9 Or CInt(Mid(temp2(0), 9, 2)) = 12) Then
                     MsgBox("このデータは事業所情報ですか？" & Chr(13) & "登録番号（元売コード）の数値が違います。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "登録番号（元売コード）エラー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
@@ -388,6 +391,7 @@ Public Class F_Main
                 If CInt(Mid(temp2(0), 9, 2)) = 6 Then
                     MsgBox("このデータは事業所情報ですか？" & Chr(13) & "登録番号内（元売コード）の数値６は登録できません。" & Chr(13) & "このコードに該当する元売は、旧（株）ジャパンエナジーです。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "登録番号（元売コード）エラー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
@@ -395,6 +399,7 @@ Public Class F_Main
                 If CInt(Mid(temp2(0), 9, 2)) = 14 Then
                     MsgBox("このデータは事業所情報ですか？" & Chr(13) & "登録番号内（元売コード）の数値１４は登録できません。" & Chr(13) & "このコードに該当する元売は、ＭＯＣです。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "登録番号（元売コード）エラー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
@@ -402,6 +407,7 @@ Public Class F_Main
                 If CInt(Mid(temp2(0), 9, 2)) = 8 Then
                     MsgBox("このデータは事業所情報ですか？" & Chr(13) & "登録番号（元売コード）の数値８は登録できません。" & Chr(13) & "このコードに該当する元売は、旧九州石油（株）です。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "登録番号（元売コード）エラー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
@@ -409,6 +415,7 @@ Public Class F_Main
                 If Len(temp2(0)) <> 12 Then
                     MsgBox("このデータは事業所情報ですか？" & Chr(13) & "登録番号の桁数が違います。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "登録番号桁オーバー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
@@ -416,6 +423,7 @@ Public Class F_Main
                 If Len(temp2(1)) > 30 Then
                     MsgBox("このデータは事業所情報ですか？" & Chr(13) & "事業所名称が３０文字を越えています。" & Chr(13) & "全角３０文字以内でお願いします。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "事業所名称の文字数オーバー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
@@ -423,6 +431,7 @@ Public Class F_Main
                 If Len(temp2(2)) > 44 Then
                     MsgBox("このデータは事業所情報ですか？" & Chr(13) & "事業所住所が４４文字を越えています。" & Chr(13) & "全角４４文字以内でお願いします。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "事業所住所の文字数オーバー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
@@ -430,6 +439,7 @@ Public Class F_Main
                 If Len(temp2(4)) > 24 Then
                     MsgBox("このデータは事業所情報ですか？" & Chr(13) & "直近供給先が２４文字を越えています。" & Chr(13) & "全角２４文字以内でお願いします。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "直近供給先の文字数オーバー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
@@ -437,6 +447,7 @@ Public Class F_Main
                 If temp2(5) <> "二者" And temp2(5) <> "三者" And temp2(5) <> "四者" Then
                     MsgBox("このデータは事業所情報ですか？" & Chr(13) & "二者、三者、四者以外の言葉が入っています。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "二者三者四者の別エラー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
@@ -568,7 +579,7 @@ Public Class F_Main
 
             Else
                 '2行目以降を読む
-                Dim temp() As String = str.Split(","c)
+                Dim temp() As String = (New FileIO.TextFieldParser(New System.IO.StringReader(str)) With {.Delimiters = {","}}).ReadFields()
                 Dim temp2(4) As String
 
                 If temp(1) <> "" Then
@@ -594,6 +605,7 @@ Public Class F_Main
                 If Len(temp2(0)) > 42 Then
                     MsgBox("このデータは購入者情報ですか？" & Chr(13) & "購入者の氏名が４２文字を越えています。" & Chr(13) & "全角４２文字以内でお願いします。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "氏名の文字数オーバー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
@@ -601,6 +613,7 @@ Public Class F_Main
                 If Len(temp2(1)) > 55 Then
                     MsgBox("このデータは購入者情報ですか？" & Chr(13) & "フリガナが５５文字を越えています。" & Chr(13) & "半角５５文字以内でお願いします。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "フリガナの文字数オーバー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
@@ -608,6 +621,7 @@ Public Class F_Main
                 If Len(temp2(2)) > 44 Then
                     MsgBox("このデータは購入者情報ですか？" & Chr(13) & "購入者の住所が４４文字を越えています。" & Chr(13) & "全角４４文字以内でお願いします。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "住所の文字数オーバー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
@@ -615,6 +629,7 @@ Public Class F_Main
                 If Len(temp2(4)) > 18 Then
                     MsgBox("このデータは購入者情報ですか？" & Chr(13) & "所属農林漁協等組合名が１８文字を越えています。" & Chr(13) & "全角１８文字以内でお願いします。" & Chr(13) & "ご確認ください。" & Chr(13) & Chr(13) & "エラー行：" & i & "行目" & Chr(13) & Chr(13) & "作業を中止します。", , "所属農林漁協当組合名の文字数オーバー")
                     sr.Close()
+                    rs.Close()
                     Cursor.Current = cs
                     Exit Sub
                 End If
@@ -780,6 +795,7 @@ Public Class F_Main
                             If MsgBox("登録番号【" & rs1.Fields("登録番号").Value & "】は" & Chr(13) & "元売コード自動変換（06→02）後、現在登録済みのものと重複します。" & Chr(13) & "このまま続けますか？", MsgBoxStyle.YesNo, "登録番号の重複エラー") = vbNo Then
                                 MsgBox("処理を中止します。")
                                 rs2.Close()
+                                DB2.Close()
                                 Cursor.Current = cs
                                 Exit Sub
                             End If
@@ -788,6 +804,7 @@ Public Class F_Main
                             If MsgBox("登録番号【" & rs1.Fields("登録番号").Value & "】は重複しています。" & Chr(13) & "このまま続けますか？", MsgBoxStyle.YesNo, "登録番号の重複エラー") = vbNo Then
                                 MsgBox("処理を中止します。")
                                 rs2.Close()
+                                DB2.Close()
                                 Cursor.Current = cs
                                 Exit Sub
                             End If
@@ -817,6 +834,7 @@ Public Class F_Main
                         If MsgBox("購入者【" & rs1.Fields("氏名").Value & "】は重複しています。" & Chr(13) & "このまま続けますか？", MsgBoxStyle.YesNo, "購入者の重複エラー") = vbNo Then
                             MsgBox("処理を中止します。")
                             rs2.Close()
+                            DB2.Close()
                             Cursor.Current = cs
                             Exit Sub
                         End If
@@ -1136,13 +1154,13 @@ Public Class F_Main
 
         ' Keeps one row per distinct (SEQ_購入者, グループ番号) pair, then empties the table and writes the
         ' pairs back. Duplicates from the migration and any already present are both removed.
-        ' arrB1 holds at most 1000 distinct pairs, with index 0 unused.
+        ' arrB1 has room for every row as a distinct pair, with index 0 unused.
         If rs2.RecordCount <> 0 Then
 
             rs2.MoveFirst()
             j = 0
             Erase arrB1
-            ReDim arrB1(2, 1000)
+            ReDim arrB1(2, rs2.RecordCount)
             While rs2.EOF = False
                 '0番目からでも1番目からでも、arrB1の0番目は空を前提にする
                 s = 0
@@ -1176,6 +1194,8 @@ Public Class F_Main
                 End If
             Next
         End If
+        rs2.Close()
+        DB2.Close()
         Cursor.Current = cs
         MsgBox("処理が終了しました。")
 
@@ -1200,6 +1220,7 @@ Public Class F_Main
             ArrMotouri(c, 1) = rs.Fields("元売名").Value
             rs.MoveNext()
         Next c
+        rs.Close()
         rs = Nothing
         Return (ArrMotouri)
     End Function

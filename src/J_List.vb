@@ -45,7 +45,7 @@ Friend Class J_List
     Private Sub CmdDetail_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles cmdDetail.Click
         'データがない場合はエラー
         If gvList.SelectedCells.Count = 0 Then
-            MsgBox("データがありません。", MsgBoxStyle.OkOnly And MsgBoxStyle.Critical, "エラー")
+            MsgBox("データがありません。", MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, "エラー")
             Exit Sub
         End If
         'データがある場合SSロードへ
@@ -72,7 +72,7 @@ Friend Class J_List
 
         'データがない場合はエラー
         If gvList.Rows.Count = 0 Then
-            MsgBox("データがありません。", MsgBoxStyle.OkOnly And MsgBoxStyle.Critical, "印刷エラー")
+            MsgBox("データがありません。", MsgBoxStyle.OkOnly Or MsgBoxStyle.Critical, "印刷エラー")
             Exit Sub
         End If
 
@@ -109,8 +109,10 @@ Friend Class J_List
                 Rs.Update()
             Next
         End With
+        Rs.Close()
 
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
 

@@ -33,7 +33,7 @@ Public Class J_view
                       Microsoft.Reporting.WinForms.ProcessingMode.Local
             'レポートファイルのパス
             ReportViewer1.LocalReport.ReportPath =
-                      System.Environment.CurrentDirectory & "\ListJigyousyo.rdlc"
+                      GetPath() & "\ListJigyousyo.rdlc"
             'DataSetが複数ならこの作業を繰り返す
             Dim ds As New Microsoft.Reporting.WinForms.ReportDataSource()
             ' Must equal the dataset name declared in ListJigyousyo.rdlc, or the report cannot

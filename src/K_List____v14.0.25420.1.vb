@@ -79,9 +79,10 @@ Partial Friend Class K_List
         wRS2 = DB.OpenRecordset("p_購入者一覧")
         Do Until wRS1.EOF
             ' The counter rises before the filter, so each skipped restored-deletion row leaves a
-            ' gap in Print SEQ. As a Short it overflows past 32767 source rows.
+            ' gap in Print SEQ. As a Short it overflows past 32767 source rows. A Null フリガナ is not
+            ' the marker, so its row is printed.
             wkSEQ += 1
-            If wRS1.Fields("フリガナ").Value <> "★削除データのため一時復活" Then
+            If IsDBNull(wRS1.Fields("フリガナ").Value) OrElse wRS1.Fields("フリガナ").Value <> "★削除データのため一時復活" Then
                 wRS2.AddNew()
                 wRS2.Fields("Print SEQ").Value = wkSEQ
                 wRS2.Fields("SEQ_購入者").Value = wRS1.Fields("SEQ_購入者").Value
@@ -97,7 +98,10 @@ Partial Friend Class K_List
             End If
             wRS1.MoveNext()
         Loop
+        wRS1.Close()
+        wRS2.Close()
         Report.ShowDialog()
+        Report.Dispose()
     End Sub
 
 
@@ -138,7 +142,7 @@ Partial Friend Class K_List
             sql = sql & "SELECT "
             sql = sql & "t_購入者一覧.SEQ_購入者, t_購入者一覧.氏名, t_購入者一覧.フリガナ, t_購入者一覧.所在地, "
             sql = sql & "t_購入者一覧.電話番号, t_購入者一覧.所属農林漁協等組合名 "
-            sql = sql & "FROM t_購入者一覧 WHERE (((t_購入者一覧.フリガナ)<>'★削除データのため一時復活'));"
+            sql = sql & "FROM t_購入者一覧 WHERE (((t_購入者一覧.フリガナ)<>'★削除データのため一時復活' Or (t_購入者一覧.フリガナ) Is Null));"
             rec = DB.OpenRecordset(sql)
             Do Until rec.EOF
                 aLine.Clear()
@@ -154,6 +158,7 @@ Partial Friend Class K_List
                 .Rows.Add(aLine.ToArray) ' リストの内容を追加
                 rec.MoveNext()
             Loop
+            rec.Close()
             .AutoResizeColumns() '列の長さを調整
         End With
     End Sub

@@ -8,7 +8,7 @@ Public Class K_group0
     '20130304分割出力対応
     Private Sub K_group0_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Fills the list from the whole group table. Every item gets exactly two columns, and the
-        ' sorter relies on that.
+        ' sorter relies on that; the handlers below add each item whole for the same reason.
         Dim SQL As String
         Dim RS1 As DAO.Recordset
 
@@ -64,17 +64,16 @@ Public Class K_group0
 
         i = 0
         ' Items are copied in this list's current display order, so a column sort made here
-        ' carries over.
+        ' carries over unless the opener's list is sorted by a column itself.
         For A = 0 To BEFORE - 1
 
-            K目_group1.ListView1.Items.Add(ListView1.Items(A).Text)
-            K目_group1.ListView1.Items(i).SubItems.Add(ListView1.Items(A).SubItems(1).Text)
+            Dim item As ListViewItem = K目_group1.ListView1.Items.Add(New ListViewItem(New String() {ListView1.Items(A).Text, ListView1.Items(A).SubItems(1).Text}))
 
             ' The text compares to a Short, so it is matched as a number. For example, item "7" is
             ' checked when nArr holds 7.
             For s = 0 To j - 1
-                If nArr(s) = K目_group1.ListView1.Items(A).Text Then
-                    K目_group1.ListView1.Items(A).Checked = True
+                If nArr(s) = item.Text Then
+                    item.Checked = True
                 End If
             Next
 
@@ -122,8 +121,7 @@ Public Class K_group0
         i = 0
         While AFTER.EOF <> True
 
-            ListView1.Items.Add(AFTER.Fields("グループ番号").Value)
-            ListView1.Items(i).SubItems.Add(AFTER.Fields("グループ名").Value)
+            ListView1.Items.Add(New ListViewItem(New String() {AFTER.Fields("グループ番号").Value, AFTER.Fields("グループ名").Value}))
             i = i + 1
             AFTER.MoveNext()
         End While
@@ -208,8 +206,7 @@ Public Class K_group0
         i = 0
         While AFTER.EOF <> True
 
-            ListView1.Items.Add(AFTER.Fields("グループ番号").Value)
-            ListView1.Items(i).SubItems.Add(AFTER.Fields("グループ名").Value)
+            ListView1.Items.Add(New ListViewItem(New String() {AFTER.Fields("グループ番号").Value, AFTER.Fields("グループ名").Value}))
             i = i + 1
             AFTER.MoveNext()
         End While
@@ -254,13 +251,12 @@ Public Class K_group0
             End While
 
 
-            AFTER.MoveFirst()
+            If AFTER.RecordCount <> 0 Then AFTER.MoveFirst()
             ListView1.Items.Clear()
             i = 0
             While AFTER.EOF <> True
 
-                ListView1.Items.Add(AFTER.Fields("グループ番号").Value)
-                ListView1.Items(i).SubItems.Add(AFTER.Fields("グループ名").Value)
+                ListView1.Items.Add(New ListViewItem(New String() {AFTER.Fields("グループ番号").Value, AFTER.Fields("グループ名").Value}))
                 i = i + 1
                 AFTER.MoveNext()
             End While

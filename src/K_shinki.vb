@@ -118,11 +118,10 @@ Friend Class K_shinki
 
         rs.Fields("所属農林漁協等組合名").Value = TxtDetail(4).Text
 
-        Dim K_num As Short
+        Dim K_num As Integer
         ' Read the AutoNumber before Update. DAO fills it at AddNew, and after Update the
         ' recordset returns to the record that was current before AddNew, so a later read would
-        ' give another row's number. K_num is Short, so this holds only for sequence values up to
-        ' 32767.
+        ' give another row's number.
         K_num = rs.Fields("SEQ_購入者").Value
 
         rs.Update()
@@ -274,6 +273,7 @@ Friend Class K_shinki
 
                 rs = DB.OpenRecordset("t_グループ一覧")
 
+                strK_num = .CmbGroup.SelectedItem
                 .CmbGroup.Items.Clear()
                 .CmbGroup.Items.Add("")
 

@@ -33,7 +33,7 @@ Public Class K_view
                       Microsoft.Reporting.WinForms.ProcessingMode.Local
             'レポートファイルのパス
             ReportViewer1.LocalReport.ReportPath =
-                      System.Environment.CurrentDirectory & "\ListKounyusya.rdlc"
+                      GetPath() & "\ListKounyusya.rdlc"
             'DataSetが複数ならこの作業を繰り返す
             Dim ds As New Microsoft.Reporting.WinForms.ReportDataSource()
             ' Must equal the dataset name declared in ListKounyusya.rdlc, or the report cannot

@@ -67,6 +67,7 @@ Public Class S_Group1
                        "名前を変更してください。", , "グループ名の重複")
                 ' Clearing the box means a duplicate name cannot be left in it.
                 tboxGroup.Clear()
+                rs.Close()
                 Exit Sub
             End If
             rs.MoveNext()
@@ -99,6 +100,7 @@ Step_1:
                 If rs.Fields("グループ名").Value = tboxGroup.Text Then
                     MsgBox("このグループ名は、既に登録してあります。" & Chr(13) & _
                            "名前を変更してください。", , "グループ名の重複")
+                    rs.Close()
                     Exit Sub
                 End If
                 rs.MoveNext()
@@ -159,6 +161,7 @@ Step_2:
                 rs.Update()
             End If
         Next
+        rs.Close()
 
         MsgBox("新規グループの登録が完了しました。" & Chr(13) & _
                "総括表に戻ります。", , "新規登録の完了")

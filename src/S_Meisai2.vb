@@ -70,7 +70,7 @@ Partial Friend Class S_Meisai2
                 Txtdetail(0).Text = myRS(0).Value
                 ' Record fields 2 to 4 fill Txtdetail 2 to 4 by the same index.
                 For ii = 2 To 4
-                    Txtdetail(ii).Text = myRS(ii).Value
+                    Txtdetail(ii).Text = Convert.ToString(myRS(ii).Value)
                 Next ii
             End If
             myRS.MoveNext()
@@ -200,6 +200,10 @@ Partial Friend Class S_Meisai2
             If .Rows(0).IsNewRow Then  'データがない場合
                 MsgBox("データがありません。", MsgBoxStyle.OkOnly, "未入力データの確認")
                 .Item(1, 0).Selected = True
+                Exit Sub
+            End If
+            If Txtdetail(0).Text = "" Then
+                MsgBox("購入者が選択されていません。", MsgBoxStyle.OkOnly, "未入力データの確認")
                 Exit Sub
             End If
 
@@ -333,6 +337,7 @@ Partial Friend Class S_Meisai2
             CmbKounyu.Items.Add(myRS(1).Value & "   " & myRS(0).Value)
             myRS.MoveNext()
         Loop
+        myRS.Close()
         myRS = DB.OpenRecordset("t_グループ一覧")
 		' The empty first entry stands for "all buyers" in CmbGroup_SelectedIndexChanged.
 		CmbGroup.Items.Add("")
@@ -340,6 +345,7 @@ Partial Friend Class S_Meisai2
             CmbGroup.Items.Add(myRS(1).Value)
             myRS.MoveNext()
         Loop
+        myRS.Close()
 
         With gvList
             .ColumnCount = 3
@@ -450,7 +456,7 @@ Partial Friend Class S_Meisai2
         myGroup = CmbGroup.SelectedItem
 
         If myGroup = "" Then
-            myRS = DB.OpenRecordset("t_購入者一覧")
+            myRS = DB.OpenRecordset(GetKounyuSQL("0"))
         Else
             c = ""
             c = c & "SELECT t_購入者一覧.* "
@@ -477,6 +483,7 @@ Partial Friend Class S_Meisai2
             CmbKounyu.Items.Add(myRS(1).Value & "   " & myRS(0).Value)
             myRS.MoveNext()
         Loop
+        myRS.Close()
 
         For ii = 2 To 4
             Txtdetail(ii).Clear()

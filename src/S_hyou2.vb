@@ -27,7 +27,7 @@ Friend Class S_hyou2
             If GetSEQ(CmbKounyu.Text) = rs.Fields(0).Value Then
                 Txtdetail(0).Text = rs.Fields(0).Value
                 For i = 2 To 4
-                    Txtdetail(i).Text = rs.Fields(i).Value
+                    Txtdetail(i).Text = Convert.ToString(rs.Fields(i).Value)
                 Next
             End If
             rs.MoveNext()
@@ -286,6 +286,10 @@ Friend Class S_hyou2
                 .Item(1, 0).Selected = True
                 Exit Sub
             End If
+            If Txtdetail(0).Text = "" Then
+                MsgBox("購入者が選択されていません。", MsgBoxStyle.OkOnly, "未入力データの確認")
+                Exit Sub
+            End If
             For i = 0 To .RowCount - 1
                 If .Rows(i).IsNewRow Then
                     Continue For
@@ -380,6 +384,7 @@ Friend Class S_hyou2
             CmbKounyu.Items.Add(rs.Fields(1).Value & "   " & rs.Fields(0).Value)
             rs.MoveNext()
         End While
+        rs.Close()
 
         rs = DB.OpenRecordset("t_グループ一覧")
         ' The blank entry lets the user go back to the unfiltered buyer list.
@@ -388,6 +393,7 @@ Friend Class S_hyou2
             CmbGroup.Items.Add(rs.Fields(1).Value)
             rs.MoveNext()
         End While
+        rs.Close()
 
         ' The month and year come from S_hyou's default instance, so that form must already show
         ' them when this one loads.
@@ -592,6 +598,7 @@ Friend Class S_hyou2
             CmbKounyu.Items.Add(rs.Fields(1).Value & "   " & rs.Fields(0).Value)
             rs.MoveNext()
         End While
+        rs.Close()
 
         For i = 2 To 4
             Txtdetail(i).Clear()
@@ -606,7 +613,7 @@ Friend Class S_hyou2
         Dim strCar2 As String
 
         Select Case e.Column.Index
-            Case 1, 2
+            Case 0, 1, 2
                 ' A non-numeric or blank cell becomes MaxValue when ascending and MinValue when
                 ' descending. Because the grid reverses the result for descending, blanks end up
                 ' last either way.

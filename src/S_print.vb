@@ -103,6 +103,7 @@ Friend Class S_print
             ' p_総括表 has already been emptied at this point, so earlier print rows are gone even
             ' when nothing is printed.
             MsgBox("データがありません。", , "印刷エラー")
+            SW_Data.Close()
             DR_Data.Close()
             DR_Data = Nothing
             Return False

@@ -53,6 +53,7 @@ Friend Class S_print2
         '購入者データがない場合は印刷しない。
         If DR_Data.EOF = True Then
             MsgBox("データがありません。", , "印刷エラー")
+            SW_Data.Close()
             DR_Data.Close()
             DR_Data = Nothing
             Exit Sub

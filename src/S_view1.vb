@@ -44,9 +44,9 @@ Public Class S_view1
         ' Ticking any recipient copy clears the check copy, so the check copy never prints
         ' together with recipient copies.
         If cbZenseki.Checked = True Then
-            RemoveHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            RemoveHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
             cbTest.Checked = False
-            AddHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            AddHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
         End If
 
         cb_CheckedChanged(sender, e)
@@ -56,9 +56,9 @@ Public Class S_view1
     Private Sub cbKenseki_CheckedChanged(sender As Object, e As EventArgs) Handles cbKenseki.CheckedChanged
 
         If cbKenseki.Checked = True Then
-            RemoveHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            RemoveHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
             cbTest.Checked = False
-            AddHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            AddHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
         End If
 
         cb_CheckedChanged(sender, e)
@@ -68,9 +68,9 @@ Public Class S_view1
     Private Sub cbMotouri_CheckedChanged(sender As Object, e As EventArgs) Handles cbMotouri.CheckedChanged
 
         If cbMotouri.Checked = True Then
-            RemoveHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            RemoveHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
             cbTest.Checked = False
-            AddHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            AddHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
         End If
 
         cb_CheckedChanged(sender, e)
@@ -80,9 +80,9 @@ Public Class S_view1
     Private Sub cbHanbai_CheckedChanged(sender As Object, e As EventArgs) Handles cbHanbai.CheckedChanged
 
         If cbHanbai.Checked = True Then
-            RemoveHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            RemoveHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
             cbTest.Checked = False
-            AddHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            AddHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
         End If
 
         cb_CheckedChanged(sender, e)
@@ -146,7 +146,7 @@ Public Class S_view1
         Me.ReportViewer1.SetDisplayMode(DisplayMode.PrintLayout)
 
         'レポートに使用するrdlcファイルのパスを指定
-        Me.ReportViewer1.LocalReport.ReportPath = System.Environment.CurrentDirectory & "\SoukatsuHyo.rdlc"
+        Me.ReportViewer1.LocalReport.ReportPath = Microsoft.VisualBasic.Compatibility.VB6.Support.GetPath() & "\SoukatsuHyo.rdlc"
 
         'プレビューに渡すパラメータを生成
         Dim IP As New System.Collections.Generic.List(Of Microsoft.Reporting.WinForms.ReportParameter)()
@@ -167,6 +167,7 @@ Public Class S_view1
         ' blanks.
         IP.Add(New Microsoft.Reporting.WinForms.ReportParameter("HanbaiName", rs.Fields("販売業者氏名").Value.ToString & "　　印"))
         IP.Add(New Microsoft.Reporting.WinForms.ReportParameter("DateCol", rs.Fields("日付欄").Value.ToString & "　　　　　　　　年　　　　　　　　月　　　　　　　　日"))
+        rs.Close()
 
         'プレビューにパラメータを渡す。
         Me.ReportViewer1.LocalReport.SetParameters(IP)

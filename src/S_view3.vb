@@ -45,36 +45,36 @@ Public Class S_view3
     Private Sub cbZenseki_CheckedChanged(sender As Object, e As EventArgs) Handles cbZenseki.CheckedChanged
         ' Ticking any recipient copy clears check-only, keeping the two modes exclusive.
         If cbZenseki.Checked Then
-            RemoveHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            RemoveHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
             cbTest.Checked = False
-            AddHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            AddHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
         End If
         Me.cb_CheckedChanged(sender, e)
     End Sub
 
     Private Sub cbKenseki_CheckedChanged(sender As Object, e As EventArgs) Handles cbKenseki.CheckedChanged
         If cbKenseki.Checked Then
-            RemoveHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            RemoveHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
             cbTest.Checked = False
-            AddHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            AddHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
         End If
         Me.cb_CheckedChanged(sender, e)
     End Sub
 
     Private Sub cbMotouri_CheckedChanged(sender As Object, e As EventArgs) Handles cbMotouri.CheckedChanged
         If cbMotouri.Checked Then
-            RemoveHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            RemoveHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
             cbTest.Checked = False
-            AddHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            AddHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
         End If
         Me.cb_CheckedChanged(sender, e)
     End Sub
 
     Private Sub cbHanbai_CheckedChanged(sender As Object, e As EventArgs) Handles cbHanbai.CheckedChanged
         If cbHanbai.Checked Then
-            RemoveHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            RemoveHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
             cbTest.Checked = False
-            AddHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            AddHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
         End If
         Me.cb_CheckedChanged(sender, e)
     End Sub
@@ -138,9 +138,8 @@ Public Class S_view3
             ' add a second DataSet1.
             Call ReportViewer1.Reset()
             Call ReportViewer1.SetDisplayMode(DisplayMode.PrintLayout)
-            ' This file is looked up in the current directory, while the mdb path comes from
-            ' VB6.GetPath.
-            ReportViewer1.LocalReport.ReportPath = Environment.CurrentDirectory & "\MeisaiHyo.rdlc"
+            ' This file is looked up beside the mdb, in the VB6.GetPath folder.
+            ReportViewer1.LocalReport.ReportPath = VB6.GetPath() & "\MeisaiHyo.rdlc"
 
             'ヘッダー項目
             Dim listparams As New List(Of ReportParameter)        'ヘッダーデータ取得用
@@ -155,6 +154,7 @@ Public Class S_view3
             listparams.Add(New ReportParameter("DateCol", rs.Fields.Item("日付欄").Value.ToString() & "　　　　　　　　年　　　　　　　　月　　　　　　　　日"))
             ' Joined with hyphens, for example 13, 045 and 7 give "13-045-7".
             listparams.Add(New ReportParameter("MotouriCode_Meisai", rs.Fields.Item("県コード").Value.ToString() & "-" & rs.Fields.Item("業者番号").Value.ToString() & "-" & rs.Fields.Item("元売コード").Value.ToString()))
+            rs.Close()
 
             ' Each name must match a parameter declared in MeisaiHyo.rdlc.
             Call ReportViewer1.LocalReport.SetParameters(listparams)

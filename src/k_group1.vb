@@ -73,14 +73,13 @@ Public Class k_group1
                 ' The caller's list is rebuilt from scratch in this dialog's current display
                 ' order, so a sorted view changes the caller's order.
                 fobj_syusei.ListView1.Items.Clear()
-                ' j is the index of the row just appended to the caller's list. It matches only
-                ' while that list keeps insertion order.
+                ' j counts the rows appended to the caller's list. Each row is added whole, so a
+                ' sorted caller's list keeps each number with its name.
                 Dim j As Int16 = 0
                 For k = 0 To ListView1.Items.Count - 1
                     If ListView1.Items(k).Checked = True Then
-                        fobj_syusei.ListView1.Items.Add(ListView1.Items(k).Text)
                         ' SubItems(1) is the group-name column.
-                        fobj_syusei.ListView1.Items(j).SubItems.Add(ListView1.Items(k).SubItems(1).Text)
+                        fobj_syusei.ListView1.Items.Add(New ListViewItem(New String() {ListView1.Items(k).Text, ListView1.Items(k).SubItems(1).Text}))
                         j += 1
                     End If
                 Next
@@ -90,8 +89,7 @@ Public Class k_group1
                 Dim j As Int16 = 0
                 For k = 0 To ListView1.Items.Count - 1
                     If ListView1.Items(k).Checked = True Then
-                        fobj_shinki.ListView1.Items.Add(ListView1.Items(k).Text)
-                        fobj_shinki.ListView1.Items(j).SubItems.Add(ListView1.Items(k).SubItems(1).Text)
+                        fobj_shinki.ListView1.Items.Add(New ListViewItem(New String() {ListView1.Items(k).Text, ListView1.Items(k).SubItems(1).Text}))
                         j += 1
                     End If
                 Next

@@ -38,9 +38,9 @@ Public Class S_view2
     Private Sub cbZenseki_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles cbZenseki.CheckedChanged
         If cbZenseki.Checked Then
             '他のチェックを入れたときは確認用のチェックを外す
-            RemoveHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            RemoveHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
             cbTest.Checked = False
-            AddHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            AddHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
         End If
         cb_CheckedChanged(sender, e)
     End Sub
@@ -48,9 +48,9 @@ Public Class S_view2
     Private Sub cbKenseki_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles cbKenseki.CheckedChanged
         If cbKenseki.Checked Then
             '他のチェックを入れたときは確認用のチェックを外す
-            RemoveHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            RemoveHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
             cbTest.Checked = False
-            AddHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            AddHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
         End If
         cb_CheckedChanged(sender, e)
     End Sub
@@ -58,9 +58,9 @@ Public Class S_view2
     Private Sub cbMotouri_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles cbMotouri.CheckedChanged
         If cbMotouri.Checked Then
             '他のチェックを入れたときは確認用のチェックを外す
-            RemoveHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            RemoveHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
             cbTest.Checked = False
-            AddHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            AddHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
         End If
         cb_CheckedChanged(sender, e)
     End Sub
@@ -68,9 +68,9 @@ Public Class S_view2
     Private Sub cbHanbai_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles cbHanbai.CheckedChanged
         If cbHanbai.Checked Then
             '他のチェックを入れたときは確認用のチェックを外す
-            RemoveHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            RemoveHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
             cbTest.Checked = False
-            AddHandler cbTest.CheckedChanged, AddressOf cb_CheckedChanged
+            AddHandler cbTest.CheckedChanged, AddressOf cbTest_CheckedChanged
         End If
         cb_CheckedChanged(sender, e)
     End Sub
@@ -142,9 +142,8 @@ Public Class S_view2
         ' each reload.
         ReportViewer1.Reset()
         ReportViewer1.SetDisplayMode(DisplayMode.PrintLayout)
-        ' This path depends on the process's current directory, while the database path comes from
-        ' GetPath().
-        ReportViewer1.LocalReport.ReportPath = System.Environment.CurrentDirectory & "\SoukatsuHyo.rdlc"
+        ' The report file is found beside the database, in the GetPath() folder.
+        ReportViewer1.LocalReport.ReportPath = GetPath() & "\SoukatsuHyo.rdlc"
 
         Dim myParameters As New List(Of ReportParameter)()
 
@@ -163,6 +162,7 @@ Public Class S_view2
 
         ' The full-width spaces after the stored value lay out the year, month and day blanks.
         myParameters.Add(New ReportParameter("DateCol", utpTable.Fields("日付欄").Value.ToString & "　　　　　　　　年　　　　　　　　月　　　　　　　　日"))
+        utpTable.Close()
 
         ReportViewer1.LocalReport.SetParameters(myParameters)
 
@@ -187,6 +187,7 @@ Public Class S_view2
         '「印刷」フォームを表示する
         'フォームがモーダルウィンドウで表示される
         s_print.ShowDialog()
+        s_print.Dispose()
 
     End Sub
 End Class

@@ -69,11 +69,11 @@ Public Class DataTransferTests
         NewDatabase()
         Dim d As String = NewFolder()
         Dim good As String = Csv(d, "Jigyousya-Jouhou.csv", DealerHeader,
-            "1,01-2345-07-8,ABC石油,港区1,０３-1111,,供給元,三者,False",
+            "1,01-2345-07-8,""ABC石油,本店"",港区1,０３-1111,,供給元,三者,False",
             "2,47-0001-02-1,Ｂ石油,那覇市,098-1,,供給元,二者,False")
         Dim f As F_Main = OpenFMain()
         Assert.Equal({"KokuA42System|処理が終了しました。"}, Answering(Sub() Click(f, "事業所情報のアップロード"), "file:" & good))
-        Assert.Equal({"01-2345-07-8-A|ＡＢＣ石油|港区１|03-1111|元売07|供給元|三者|False",
+        Assert.Equal({"01-2345-07-8-A|ＡＢＣ石油，本店|港区１|03-1111|元売07|供給元|三者|False",
                       "47-0001-02-1-A|Ｂ石油|那覇市|098-1|ＪＸ||二者|False"},
                      Rows("SELECT 登録番号, 名称, 所在地, 電話番号, 系列名, 直近供給先, 二者三者の別, 新旧フラグ FROM t_登録番号一覧"))
 
@@ -94,6 +94,8 @@ Public Class DataTransferTests
         Dim f As F_Main = OpenFMain()
         Dim cases = New Dictionary(Of String, String) From {
             {Row("48-0001-07-1"), "登録番号（県コード）の数値が違います。"},
+            {Row("O1-0001-07-1"), "登録番号（県コード）の数値が違います。"},
+            {Row("01-0001-O7-1"), "登録番号（元売コード）の数値が違います。"},
             {Row("01-0001-12-1"), "登録番号（元売コード）の数値が違います。"},
             {Row("01-0001-06-1"), "数値６は登録できません。"},
             {Row("01-0001-14-1"), "数値１４は登録できません。"},
@@ -124,11 +126,11 @@ Public Class DataTransferTests
         NewDatabase()
         Dim d As String = NewFolder()
         Const header As String = "SEQ_購入者,氏名,所在地,電話番号,所属農林漁協等組合名,フリガナ"
-        Dim good As String = Csv(d, "Kounyusya-Jouhou.csv", header, "1,山田 太郎,港区1,０３-1,港漁協,ヤマダ", "2,佐藤,北区,03-2,,")
+        Dim good As String = Csv(d, "Kounyusya-Jouhou.csv", header, "1,山田 太郎,""港区1,2"",０３-1,港漁協,ヤマダ", "2,佐藤,北区,03-2,,")
         Dim f As F_Main = OpenFMain()
         Assert.Equal({"KokuA42System|処理が終了しました。"}, Answering(Sub() Click(f, "購入者情報のアップロード"), "file:" & good))
         Dim added As List(Of String) = Rows("SELECT * FROM t_購入者一覧")
-        Assert.Equal({"1|山田　太郎|港区１|03-1|港漁協|ﾔﾏﾀﾞ", "2|佐藤|北区|03-2||"}, added)
+        Assert.Equal({"1|山田　太郎|港区１，２|03-1|港漁協|ﾔﾏﾀﾞ", "2|佐藤|北区|03-2||"}, added)
 
         Dim twice As String = Csv(d, "twice.csv", header, "1,伊藤,南区,1,,", "2,伊藤,南区,1,,")
         Assert.StartsWith("購入者のダブりエラー|新規データ内でダブりがあります。", Answering(Sub() Click(f, "購入者情報のアップロード"), "file:" & twice).Single())
@@ -164,7 +166,8 @@ Public Class DataTransferTests
             "INSERT INTO t_登録番号一覧 (登録番号, 名称) VALUES ('01-4444-07-4', '丁');" &
             "INSERT INTO t_購入者一覧 (氏名, 所在地, 電話番号) VALUES ('鈴木', '南区', '2');" &
             "INSERT INTO t_グループ一覧 (グループ名) VALUES ('Ｂ組');" &
-            "INSERT INTO t_グループ登録リスト VALUES (1, 1);")
+            "INSERT INTO t_グループ登録リスト VALUES (1, 1);" &
+            "WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 1000) INSERT INTO t_グループ登録リスト SELECT 100 + i, 1 FROM n;")
         Dim f As F_Main = OpenFMain()
         Dim seen As List(Of String) = Answering(Sub() Click(f, Migrate),
             "file:" & OlderDatabase("KOKU-A-DB3.mdb"), "Yes", "OK", "Yes")
@@ -177,7 +180,8 @@ Public Class DataTransferTests
                      Rows("SELECT 登録番号, 系列名, 新旧フラグ FROM t_登録番号一覧"))
         Assert.Equal({"1|鈴木", "2|佐藤"}, Rows("SELECT SEQ_購入者, 氏名 FROM t_購入者一覧"))
         Assert.Equal({"1|Ｂ組|", "2|Ａ組|3"}, Rows("SELECT * FROM t_グループ一覧"))
-        Assert.Equal({"1|1", "2|2", "2|1"}, Rows("SELECT * FROM t_グループ登録リスト"))
+        Assert.Equal({"1|1", "2|2", "2|1"}, Rows("SELECT * FROM t_グループ登録リスト WHERE SEQ_購入者 < 100"))
+        Assert.Equal(1003, Rows("SELECT * FROM t_グループ登録リスト").Count)
 
         ' A No to a prompt stops before anything is written; a file not named KOKU-A-DB…, or named as
         ' this version's own file, is refused.

@@ -158,7 +158,7 @@ Public Class DealerTests
                     v.Close()
                 End If
             End Sub
-        Environment.CurrentDirectory = Folder
+        Environment.CurrentDirectory = IO.Path.GetTempPath()
         t.Start()
         Click(l, "印刷")
         Dim lines As New List(Of String) From {"1|1|01-2345-07-1-A|甲|所在地|011-111-1111|元売07|三者|供給先", "2|3|01-2345-07-3|丙|" & New String("所"c, 44) & "|011-111-1111|元売07|三者|供給先"}

@@ -150,16 +150,19 @@ Public Class PurchaserTests
     <Fact>
     Public Sub PrintPreviewsTheList()
         Seed()
-        Environment.CurrentDirectory = Folder
+        ' A purchaser with no フリガナ, as another program may leave it; the program is started from another folder.
+        Sqlite(Folder & "/KOKU-A-DB4.mdb", "INSERT INTO t_購入者一覧 (氏名, 所在地, 電話番号) VALUES ('田中', '古賀市', '092-1');")
+        Environment.CurrentDirectory = IO.Path.GetTempPath()
         MainMenu.DefInstance.CmdKList.PerformClick()
         Dim list As K_List = Shown(K_List.DefInstance)
+        Assert.Equal("4|田中||古賀市|092-1|", Grid(list.gvList)(2))
         Dim text As String = Nothing
         Working(Sub() list.CmdPrint.PerformClick(),
                 Doing(Of K_view)(Sub(v)
                                      text = v.ReportViewer1.Text
                                      v.Close()
                                  End Sub))
-        Assert.Equal({"1|1|山田太郎|ﾔﾏﾀﾞ|糸島市|092-333-4444|糸島漁協", "2|2|佐藤花子|ｻﾄｳ|宗像市|0940-11-2222|宗像漁協"}, Rows("SELECT * FROM p_購入者一覧"))
+        Assert.Equal({"1|1|山田太郎|ﾔﾏﾀﾞ|糸島市|092-333-4444|糸島漁協", "2|2|佐藤花子|ｻﾄｳ|宗像市|0940-11-2222|宗像漁協", "4|4|田中||古賀市|092-1|"}, Rows("SELECT * FROM p_購入者一覧"))
         Assert.Contains(String.Join(vbTab, {"Print SEQ", "SEQ_購入者", "氏名", "フリガナ", "所在地", "電話番号", "所属農林漁協等組合名"}) & Environment.NewLine &
                         String.Join(vbTab, {"1", "1", "山田太郎", "ﾔﾏﾀﾞ", "糸島市", "092-333-4444", "糸島漁協"}) & Environment.NewLine, text)
         CloseAll()
@@ -202,6 +205,58 @@ Public Class PurchaserTests
         Assert.Equal("宗像東", f.ListView1.Items.Cast(Of ListViewItem)().Single().SubItems(1).Text)
         Assert.Equal({"2|宗像東|0", "3|福津|0"}, Rows("SELECT * FROM t_グループ一覧"))
         Assert.Equal({"2|2"}, Rows("SELECT * FROM t_グループ登録リスト"))
+        CloseAll()
+    End Sub
+
+    <Fact>
+    Public Sub Group0KeepsEachNumberWithItsNameAfterASortAndDeletesTheLastGroups()
+        Seed()
+        MainMenu.DefInstance.CmdKList.PerformClick()
+        Shown(K_List.DefInstance).CmdNew.PerformClick()
+        Dim f As K_shinki = Shown(K_shinki.DefInstance)
+        Dim listed As String = Nothing, taken As String = Nothing, left As Integer = -1
+        Dim seen As New List(Of String)
+        ' A click on a list's name column header sorts it by name; each number must stay with its name.
+        Dim byName As Action(Of ListView) = Sub(l) GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(l, {New ColumnClickEventArgs(1)})
+        Dim pairs As Func(Of ListView, String()) = Function(l) l.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & i.SubItems(1).Text & If(i.Checked, "*", "")).OrderBy(Function(p) p).ToArray()
+        byName(f.ListView1)
+        TestSupport.Working(Sub() Click(f, "グループ登録／解除"),
+            Use(Of k_group1)(Sub(g)
+                                 g.ListView1.Items(0).Checked = True
+                                 g.ListView1.Items(1).Checked = True
+                                 byName(g.ListView1)
+                                 Click(g, "グループ編集")
+                             End Sub),
+            Use(Of K_group0)(Sub(k)
+                                 byName(k.ListView1)
+                                 k.tbox_touroku.Text = "あ組"
+                                 seen.AddRange(Answering(Sub() k.btn_touroku.PerformClick(), "OK"))
+                                 listed = k.ListView1.Items(0).Text & "," & String.Join(",", pairs(k.ListView1))
+                                 k.btn_back.PerformClick()
+                             End Sub),
+            Use(Of k_group1)(Sub(g)
+                                 taken = String.Join(",", pairs(g.ListView1))
+                                 Click(g, "戻　　る")
+                             End Sub))
+        Assert.Equal("3,1糸島,2宗像,3あ組", listed)
+        Assert.Equal("1糸島*,2宗像*,3あ組", taken)
+        Assert.Equal({"1糸島", "2宗像"}, pairs(f.ListView1))
+
+        ' Every group checked and deleted: the list is left empty.
+        TestSupport.Working(Sub() Click(f, "グループ登録／解除"),
+            Use(Of k_group1)(Sub(g) Click(g, "グループ編集")),
+            Use(Of K_group0)(Sub(k)
+                                 For Each i As ListViewItem In k.ListView1.Items
+                                     i.Checked = True
+                                 Next
+                                 seen.AddRange(Answering(Sub() k.btn_delete.PerformClick(), "Yes", "OK"))
+                                 left = k.ListView1.Items.Count
+                                 k.btn_back.PerformClick()
+                             End Sub),
+            Use(Of k_group1)(Sub(g) Click(g, "戻　　る")))
+        Assert.Equal(3, seen.Count)
+        Assert.Equal(0, left)
+        Assert.Empty(Rows("SELECT * FROM t_グループ一覧"))
         CloseAll()
     End Sub
 
@@ -250,11 +305,18 @@ Public Class PurchaserTests
     <Fact>
     Public Sub IkkatsuSavesOnePurchasersRowsAndTheirTotal()
         Seed()
+        ' 佐藤花子 has no phone number, as a migration from an older version may leave a purchaser.
+        Sqlite(Folder & "/KOKU-A-DB4.mdb", "UPDATE t_購入者一覧 SET 電話番号 = NULL WHERE SEQ_購入者 = 2;")
         Dim f As S_hyou = OpenSheet()
         f.CmdIkkatsu.PerformClick()
         Dim h As S_hyou2 = Shown(S_hyou2.DefInstance)
         Assert.False(f.Visible)
         Assert.Equal({"24", "2"}, {h.LblYear.Text, h.LblMonth.Text})
+
+        ' No purchaser chosen yet: nothing is saved.
+        h.gvList.Rows.Add(1, 3, 100)
+        Assert.Equal("未入力データの確認|購入者が選択されていません。", Answering(Sub() h.CmdSave.PerformClick(), "Yes").Last())
+        Assert.Empty(Rows("SELECT * FROM " & Sheet))
 
         h.CmbKounyu.SelectedItem = "山田太郎   1"
         h.gvList.Rows.Add(1, 3, 100)
@@ -262,6 +324,7 @@ Public Class PurchaserTests
         Answering(Sub() h.CmdSave.PerformClick(), "Yes", "OK")
         Assert.Equal({"3|1|山田太郎|糸島市|092-333-4444|糸島漁協|100", "10|1|山田太郎|糸島市|092-333-4444|糸島漁協|200"}, Rows("SELECT * FROM " & Sheet))
         h.CmbKounyu.SelectedItem = "佐藤花子   2"
+        Assert.Equal({"2", "宗像市", ""}, {h.Txtdetail(0).Text, h.Txtdetail(2).Text, h.Txtdetail(3).Text})
         h.CmbKounyu.SelectedItem = "山田太郎   1"
         Assert.Equal("300 ", h.LblKei.Text)
 

@@ -8,7 +8,8 @@ Public Class SummaryPrintTests
     ''' </summary>
     Private Sub MakeSheets()
         NewDatabase()
-        Environment.CurrentDirectory = Folder
+        ' The program is started from another folder than its own.
+        Environment.CurrentDirectory = IO.Path.GetTempPath()
         Dim detail As String = " (日付 TEXT, SEQ_購入者 INTEGER, 氏名 TEXT, 所在地 TEXT, 電話番号 TEXT, 購入数量 INTEGER);"
         Sqlite(Folder & "/KOKU-A-DB4.mdb",
             "INSERT INTO t_登録番号一覧 (登録番号, 名称, 所在地, 系列名, 直近供給先, 二者三者の別) VALUES ('13-0045-07-A', '試験石油', '東京都千代田区1', '元売07', '供給所', '二者');" &
@@ -37,6 +38,7 @@ Public Class SummaryPrintTests
                                 preview = f.ReportViewer1.Text
                                 f.cbTest.Checked = True
                                 check = f.ReportViewer1.Text
+                                TicksBuildAlike(f)
                                 f.Close()
                             End Sub),
             Use(Of S_print)(Sub(f) f.CmdReturn.PerformClick()))
@@ -77,6 +79,7 @@ Public Class SummaryPrintTests
                              End Sub),
             Use(Of S_view3)(Sub(f)
                                 preview = f.ReportViewer1.Text
+                                TicksBuildAlike(f)
                                 f.Close()
                             End Sub),
             Use(Of S_print2)(Sub(f) f.CmdReturn.PerformClick()),

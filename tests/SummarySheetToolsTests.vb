@@ -10,7 +10,8 @@ Public Class SummarySheetToolsTests
     ''' </summary>
     Private Function OpenSheet(Optional ByVal month As Integer = 12) As S_hyou
         NewDatabase()
-        Environment.CurrentDirectory = Folder
+        ' The program is started from another folder than its own.
+        Environment.CurrentDirectory = IO.Path.GetTempPath()
         Sqlite(Folder & "/KOKU-A-DB4.mdb",
             "INSERT INTO t_登録番号一覧 (登録番号, 名称, 所在地, 系列名, 直近供給先, 二者三者の別) VALUES ('13-0045-07-A', '試験石油', '東京都千代田区1', '元売07', '供給所', '二者');" &
             "INSERT INTO t_購入者一覧 (氏名, 所在地, 電話番号, 所属農林漁協等組合名, フリガナ) VALUES ('甲', '所1', '1', '組合', 'ｺｳ'), ('乙', '所2', '2', '', 'ｵﾂ'), ('丙', '所3', '3', '', 'ﾍｲ');" &
@@ -62,9 +63,14 @@ Public Class SummarySheetToolsTests
     <Fact>
     Public Sub MeisaiSavesAPurchasersDatedRowsIntoANewDetailSheetThatTheSheetCounts()
         Dim f As S_hyou = OpenSheet()
-        Dim reread As String = Nothing
+        Dim reread As String = Nothing, nobody As String = Nothing
         Working(Sub() f.CmdMeisai.PerformClick(),
             Use(Of S_Meisai2)(Sub(m)
+                                  ' With no purchaser chosen, nothing is saved; the row is deleted again.
+                                  m.gvList.Rows.Add(1, New Date(2026, 12, 1), 5)
+                                  nobody = Answering(Sub() m.CmdSave.PerformClick(), "Yes").Last()
+                                  m.gvList.CurrentCell = m.gvList.Item(1, 0)
+                                  Answering(Sub() m.CmdDelete.PerformClick(), "Yes")
                                   m.CmbKounyu.SelectedItem = "甲   1"
                                   ' The first date is picked in the date column's calendar, as a person does.
                                   m.gvList.CurrentCell = m.gvList.Item(1, 0)
@@ -82,6 +88,7 @@ Public Class SummarySheetToolsTests
 
         Assert.Equal({"2026/12/05|1|甲|所1|1|30", "2026/12/12|1|甲|所1|1|15"}, Rows("ts_202612_13-0045-07-A_001"))
         Assert.Equal("2026-12-05|30,2026-12-12|15,45", reread)
+        Assert.Equal("未入力データの確認|購入者が選択されていません。", nobody)
         Assert.Equal({"1"}, Rows("SELECT 明細 FROM t_総括表一覧"))
         CloseAll()
     End Sub
@@ -128,6 +135,7 @@ Public Class SummarySheetToolsTests
                                 v.cbKenseki.Checked = False
                                 v.cbMotouri.Checked = False
                                 two = v.ReportViewer1.Text
+                                TicksBuildAlike(v)
                                 v.Close()
                             End Sub))
 

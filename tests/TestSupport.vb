@@ -197,6 +197,24 @@ Module TestSupport
         Assert.Empty(queue)
     End Sub
 
+    ''' <summary>
+    ''' Ticks a preview's 全石協控 copy, then its check copy, three times over: the third tick of the check
+    ''' copy builds the preview as often as the second.
+    ''' </summary>
+    Sub TicksBuildAlike(ByVal f As Form)
+        Dim viewer As Control = Find(Of Control)(f, Function(c) c.Name = "ReportViewer1")
+        Dim builds As Integer
+        Dim counts As New List(Of Integer)
+        AddHandler viewer.TextChanged, Sub() If viewer.Text <> "" Then builds += 1
+        For n As Integer = 1 To 3
+            Find(Of CheckBox)(f, Function(c) c.Name = "cbZenseki").Checked = True
+            builds = 0
+            Find(Of CheckBox)(f, Function(c) c.Name = "cbTest").Checked = True
+            counts.Add(builds)
+        Next
+        Assert.Equal(counts(1), counts(2))
+    End Sub
+
     ''' <summary>The copies in a preview: each REP_TYPE and its number of rows.</summary>
     Function Copies(ByVal preview As String) As String
         Return String.Concat(preview.Split({vbLf}, StringSplitOptions.None).Where(Function(l) l.StartsWith("（")).
