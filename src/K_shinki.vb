@@ -269,8 +269,6 @@ Friend Class K_shinki
                 rs.Close()
                 rs = Nothing
 
-                .CmbKounyu.SelectedItem = strK_kana
-
                 rs = DB.OpenRecordset("t_グループ一覧")
 
                 strK_num = .CmbGroup.SelectedItem
@@ -283,6 +281,8 @@ Friend Class K_shinki
                 Loop
 
                 .CmbGroup.SelectedItem = strK_num
+                ' The purchaser is restored after the group, whose change lists that group's purchasers.
+                .CmbKounyu.SelectedItem = strK_kana
 
                 rs.Close()
                 rs = Nothing

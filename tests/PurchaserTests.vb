@@ -379,6 +379,13 @@ Public Class PurchaserTests
         Fill(k, "高橋三郎", "古賀市", "092", "", "123", "4567", "ﾀｶﾊｼ")
         Answering(Sub() Click(k, "新規登録"), "OK")
         Assert.Contains("高橋三郎   5", h.CmbKounyu.Items.Cast(Of String)())
+
+        ' Back from 新規入力 with nothing entered, the group and the purchaser chosen are kept.
+        h.CmbGroup.SelectedItem = "宗像"
+        h.CmbKounyu.SelectedItem = "佐藤花子   2"
+        Answering(Sub() h.CmbSinki.PerformClick(), "No")
+        Answering(Sub() Click(Shown(K_shinki.DefInstance), "戻　　る"), "Yes")
+        Assert.Equal({"宗像", "佐藤花子   2", "宗像市"}, {h.CmbGroup.Text, h.CmbKounyu.Text, h.Txtdetail(2).Text})
         CloseAll()
     End Sub
 
