@@ -475,8 +475,8 @@ Partial Friend Class S_Meisai2
 
         End If
 
-        ' The buyer list is rebuilt for the chosen group, and the shown address fields are
-        ' cleared.
+        ' The buyer list is rebuilt for the chosen group, and the shown buyer number and address
+        ' fields are cleared, so a save needs a buyer chosen again.
         CmbKounyu.Items.Clear()
 
         Do Until myRS.EOF
@@ -485,6 +485,7 @@ Partial Friend Class S_Meisai2
         Loop
         myRS.Close()
 
+        Txtdetail(0).Clear()
         For ii = 2 To 4
             Txtdetail(ii).Clear()
         Next

@@ -600,6 +600,8 @@ Friend Class S_hyou2
         End While
         rs.Close()
 
+        ' The chosen purchaser is dropped with the list, so a save needs one chosen again.
+        Txtdetail(0).Clear()
         For i = 2 To 4
             Txtdetail(i).Clear()
         Next

@@ -327,6 +327,9 @@ Public Class PurchaserTests
         Assert.Equal({"2", "宗像市", ""}, {h.Txtdetail(0).Text, h.Txtdetail(2).Text, h.Txtdetail(3).Text})
         h.CmbKounyu.SelectedItem = "山田太郎   1"
         Assert.Equal("300 ", h.LblKei.Text)
+        ' Another group drops the chosen purchaser: her rows are not saved without one.
+        h.CmbGroup.SelectedItem = "宗像"
+        Assert.Equal("未入力データの確認|購入者が選択されていません。", Answering(Sub() h.CmdSave.PerformClick(), "Yes").Last())
 
         Answering(Sub() h.cmdReturn.PerformClick(), "Yes")
         Assert.True(f.Visible)

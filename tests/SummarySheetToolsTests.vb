@@ -63,12 +63,12 @@ Public Class SummarySheetToolsTests
     <Fact>
     Public Sub MeisaiSavesAPurchasersDatedRowsIntoANewDetailSheetThatTheSheetCounts()
         Dim f As S_hyou = OpenSheet()
-        Dim reread As String = Nothing, nobody As String = Nothing
+        Dim reread As String = Nothing, nobody As New List(Of String)
         Working(Sub() f.CmdMeisai.PerformClick(),
             Use(Of S_Meisai2)(Sub(m)
                                   ' With no purchaser chosen, nothing is saved; the row is deleted again.
                                   m.gvList.Rows.Add(1, New Date(2026, 12, 1), 5)
-                                  nobody = Answering(Sub() m.CmdSave.PerformClick(), "Yes").Last()
+                                  nobody.Add(Answering(Sub() m.CmdSave.PerformClick(), "Yes").Last())
                                   m.gvList.CurrentCell = m.gvList.Item(1, 0)
                                   Answering(Sub() m.CmdDelete.PerformClick(), "Yes")
                                   m.CmbKounyu.SelectedItem = "甲   1"
@@ -83,12 +83,15 @@ Public Class SummarySheetToolsTests
                                   m.CmbKounyu.SelectedItem = "乙   2"
                                   m.CmbKounyu.SelectedItem = "甲   1"
                                   reread = String.Join(",", m.gvList.Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) CDate(r.Cells(1).Value).ToString("yyyy-MM-dd") & "|" & r.Cells(2).Value)) & "," & m.LblKei.Text
+                                  ' The blank group (all purchasers) drops the chosen one, as any group does.
+                                  m.CmbGroup.SelectedIndex = 0
+                                  nobody.Add(Answering(Sub() m.CmdSave.PerformClick(), "Yes").Last())
                                   Answering(Sub() m.cmdReturn.PerformClick(), "Yes")
                               End Sub))
 
         Assert.Equal({"2026/12/05|1|甲|所1|1|30", "2026/12/12|1|甲|所1|1|15"}, Rows("ts_202612_13-0045-07-A_001"))
         Assert.Equal("2026-12-05|30,2026-12-12|15,45", reread)
-        Assert.Equal("未入力データの確認|購入者が選択されていません。", nobody)
+        Assert.Equal({"未入力データの確認|購入者が選択されていません。", "未入力データの確認|購入者が選択されていません。"}, nobody)
         Assert.Equal({"1"}, Rows("SELECT 明細 FROM t_総括表一覧"))
         CloseAll()
     End Sub
