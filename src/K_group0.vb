@@ -39,35 +39,35 @@ Public Class K_group0
         Dim s As Short
         Dim j As Short
         Dim i As Short
-        Dim K目_group1 As K_group1
+        Dim fobj_group1 As K_group1
         Dim BEFORE As Short, AFTER As Short
         ' Opener must be a K_group1, or the cast throws before anything is copied.
-        K目_group1 = CType(Opener, K_group1)
+        fobj_group1 = CType(Opener, K_group1)
 
         ' Holds at most 101 checked group numbers, and each must fit in a Short.
         Dim nArr(100) As Short
 
         BEFORE = ListView1.Items.Count
-        AFTER = K目_group1.ListView1.Items.Count
+        AFTER = fobj_group1.ListView1.Items.Count
 
 
         ' Checks are read before the opener's list is cleared, because clearing discards them.
         j = 0
         For A = 0 To AFTER - 1
-            If K目_group1.ListView1.Items(A).Checked = True Then
-                nArr(j) = K目_group1.ListView1.Items(A).Text
+            If fobj_group1.ListView1.Items(A).Checked = True Then
+                nArr(j) = fobj_group1.ListView1.Items(A).Text
                 j = j + 1
             End If
         Next
 
-        K目_group1.ListView1.Items.Clear()
+        fobj_group1.ListView1.Items.Clear()
 
         i = 0
         ' Items are copied in this list's current display order, so a column sort made here
         ' carries over unless the opener's list is sorted by a column itself.
         For A = 0 To BEFORE - 1
 
-            Dim item As ListViewItem = K目_group1.ListView1.Items.Add(New ListViewItem(New String() {ListView1.Items(A).Text, ListView1.Items(A).SubItems(1).Text}))
+            Dim item As ListViewItem = fobj_group1.ListView1.Items.Add(New ListViewItem(New String() {ListView1.Items(A).Text, ListView1.Items(A).SubItems(1).Text}))
 
             ' The text compares to a Short, so it is matched as a number. For example, item "7" is
             ' checked when nArr holds 7.
