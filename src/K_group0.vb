@@ -38,7 +38,6 @@ Public Class K_group0
         Dim A As Short
         Dim s As Short
         Dim j As Short
-        Dim i As Short
         Dim fobj_group1 As K_group1
         Dim BEFORE As Short, AFTER As Short
         ' Opener must be a K_group1, or the cast throws before anything is copied.
@@ -62,7 +61,6 @@ Public Class K_group0
 
         fobj_group1.ListView1.Items.Clear()
 
-        i = 0
         ' Items are copied in this list's current display order, so a column sort made here
         ' carries over unless the opener's list is sorted by a column itself.
         For A = 0 To BEFORE - 1
@@ -76,8 +74,6 @@ Public Class K_group0
                     item.Checked = True
                 End If
             Next
-
-            i = i + 1
         Next
 
         Me.Close()
@@ -117,12 +113,9 @@ Public Class K_group0
 
         AFTER.MoveFirst()
         ListView1.Items.Clear()
-        Dim i As Short
-        i = 0
         While AFTER.EOF <> True
 
             ListView1.Items.Add(New ListViewItem(New String() {AFTER.Fields("グループ番号").Value, AFTER.Fields("グループ名").Value}))
-            i = i + 1
             AFTER.MoveNext()
         End While
         AFTER.Close()
@@ -136,7 +129,7 @@ Public Class K_group0
     ''' </summary>
     Private Sub btn_rename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_rename.Click
         Dim AFTER As DAO.Recordset
-        Dim j As Short, i As Short
+        Dim j As Short
         Dim RENUM As Long
         Dim NAMECHG As String
         If Len(tbox_rename.Text.Trim) = 0 Then
@@ -203,11 +196,9 @@ Public Class K_group0
 
         AFTER = DB.OpenRecordset("SELECT * FROM t_グループ一覧 ORDER BY グループ番号")
         ListView1.Items.Clear()
-        i = 0
         While AFTER.EOF <> True
 
             ListView1.Items.Add(New ListViewItem(New String() {AFTER.Fields("グループ番号").Value, AFTER.Fields("グループ名").Value}))
-            i = i + 1
             AFTER.MoveNext()
         End While
         AFTER.Close()
@@ -223,7 +214,7 @@ Public Class K_group0
     ''' </summary>
     Private Sub btn_delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_delete.Click
         Dim AFTER As DAO.Recordset
-        Dim j As Short, i As Short
+        Dim j As Short
 
         If MsgBox("グループを削除します。" & Chr(13) & "よろしいですか？", MsgBoxStyle.YesNo, "グループの削除") = MsgBoxResult.No Then
             MsgBox("処理を中止します")
@@ -253,11 +244,9 @@ Public Class K_group0
 
             If AFTER.RecordCount <> 0 Then AFTER.MoveFirst()
             ListView1.Items.Clear()
-            i = 0
             While AFTER.EOF <> True
 
                 ListView1.Items.Add(New ListViewItem(New String() {AFTER.Fields("グループ番号").Value, AFTER.Fields("グループ名").Value}))
-                i = i + 1
                 AFTER.MoveNext()
             End While
             AFTER.Close()

@@ -73,24 +73,19 @@ Public Class k_group1
                 ' The caller's list is rebuilt from scratch in this dialog's current display
                 ' order, so a sorted view changes the caller's order.
                 fobj_syusei.ListView1.Items.Clear()
-                ' j counts the rows appended to the caller's list. Each row is added whole, so a
-                ' sorted caller's list keeps each number with its name.
-                Dim j As Int16 = 0
+                ' Each row is added whole, so a sorted caller's list keeps each number with its name.
                 For k = 0 To ListView1.Items.Count - 1
                     If ListView1.Items(k).Checked = True Then
                         ' SubItems(1) is the group-name column.
                         fobj_syusei.ListView1.Items.Add(New ListViewItem(New String() {ListView1.Items(k).Text, ListView1.Items(k).SubItems(1).Text}))
-                        j += 1
                     End If
                 Next
             Case Else
                 Dim fobj_shinki As K_shinki = CType(Me.Opener, K_shinki)
                 fobj_shinki.ListView1.Items.Clear()
-                Dim j As Int16 = 0
                 For k = 0 To ListView1.Items.Count - 1
                     If ListView1.Items(k).Checked = True Then
                         fobj_shinki.ListView1.Items.Add(New ListViewItem(New String() {ListView1.Items(k).Text, ListView1.Items(k).SubItems(1).Text}))
-                        j += 1
                     End If
                 Next
         End Select
