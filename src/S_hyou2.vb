@@ -611,8 +611,6 @@ Friend Class S_hyou2
 
         Dim intCar1 As Long
         Dim intCar2 As Long
-        Dim strCar1 As String
-        Dim strCar2 As String
 
         Select Case e.Column.Index
             Case 0, 1, 2
@@ -632,50 +630,6 @@ Friend Class S_hyou2
 
                 e.SortResult = IIf(intCar1 > intCar2, 1, IIf(intCar1 = intCar2, 0, -1))
                 e.Handled = True
-
-            Case Else
-                If IsDBNull(e.CellValue1) OrElse IsNothing(e.CellValue1) Then
-                    strCar1 = Nothing
-                Else
-                    strCar1 = e.CellValue1
-                End If
-                If IsDBNull(e.CellValue2) OrElse IsNothing(e.CellValue2) Then
-                    strCar2 = Nothing
-                Else
-                    strCar2 = e.CellValue2
-                End If
-
-                ' Blank strings are placed after filled ones in both directions, matching the
-                ' numeric columns.
-                If gvList.SortOrder = SortOrder.Ascending Then
-                    If IsNothing(strCar1) AndAlso IsNothing(strCar2) Then
-                        e.SortResult = 0
-                        e.Handled = True
-                    ElseIf IsNothing(strCar1) Then
-                        e.SortResult = 1
-                        e.Handled = True
-                    ElseIf IsNothing(strCar2) Then
-                        e.SortResult = -1
-                        e.Handled = True
-                    Else
-                        e.SortResult = String.Compare(strCar1, strCar2)
-                        e.Handled = True
-                    End If
-                Else
-                    If IsNothing(strCar1) AndAlso IsNothing(strCar2) Then
-                        e.SortResult = 0
-                        e.Handled = True
-                    ElseIf IsNothing(strCar1) Then
-                        e.SortResult = -1
-                        e.Handled = True
-                    ElseIf IsNothing(strCar2) Then
-                        e.SortResult = 1
-                        e.Handled = True
-                    Else
-                        e.SortResult = String.Compare(strCar1, strCar2)
-                        e.Handled = True
-                    End If
-                End If
         End Select
 
         ' SEQ is rewritten after each comparison so column 0 shows display order and not the
