@@ -25,34 +25,6 @@ Public Class PurchaserTests
         Next
     End Sub
 
-    ''' <summary>
-    ''' Runs an action while a person works the windows it opens: each step waits until a window of
-    ''' its kind shows and no message box does, then does its part.
-    ''' </summary>
-    Private Sub Working(ByVal action As Action, ByVal ParamArray steps() As Func(Of Boolean))
-        Dim queue As New Queue(Of Func(Of Boolean))(steps)
-        Dim t As New Timer With {.Interval = 150}
-        AddHandler t.Tick,
-            Sub()
-                If queue.Count > 0 AndAlso Not Application.OpenForms.Cast(Of Form)().Any(Function(f) f.GetType().Name = "MessageBoxForm") AndAlso queue.Peek()() Then queue.Dequeue()
-            End Sub
-        t.Start()
-        Try
-            action()
-        Finally
-            t.Stop()
-        End Try
-        Assert.Empty(queue)
-    End Sub
-
-    Private Function Doing(Of T As Form)(ByVal work As Action(Of T)) As Func(Of Boolean)
-        Return Function()
-                   Dim f As T = Application.OpenForms.OfType(Of T)().LastOrDefault(Function(x) x.Visible)
-                   If f IsNot Nothing Then f.BeginInvoke(work, f)
-                   Return f IsNot Nothing
-               End Function
-    End Function
-
     Private Sub Fill(ByVal f As K_shinki, ByVal ParamArray texts() As String)
         For i As Short = 1 To 7
             f.TxtDetail(i).Text = texts(i - 1)
@@ -90,10 +62,10 @@ Public Class PurchaserTests
 
         f.TxtDetail(5).Text = "12"
         Working(Sub() Click(f, "グループ登録／解除"),
-                Doing(Of k_group1)(Sub(g)
-                                       g.ListView1.Items(1).Checked = True
-                                       Click(g, "戻　　る")
-                                   End Sub))
+                Use(Of k_group1)(Sub(g)
+                                     g.ListView1.Items(1).Checked = True
+                                     Click(g, "戻　　る")
+                                 End Sub))
         Answering(Sub() Click(f, "新規登録"), "OK")
         Assert.Equal({"4|鈴木一郎|福津市|0940-12-5678|福間漁協|ｽｽﾞｷ"}, Rows("SELECT * FROM t_購入者一覧 WHERE 氏名 = '鈴木一郎'"))
         Assert.Equal({"4|2"}, Rows("SELECT * FROM t_グループ登録リスト WHERE SEQ_購入者 = 4"))
@@ -119,11 +91,11 @@ Public Class PurchaserTests
 
         f.TxtDetail(1).Text = "山田次郎"
         Working(Sub() Click(f, "グループ登録／解除"),
-                Doing(Of k_group1)(Sub(g)
-                                       g.ListView1.Items(0).Checked = False
-                                       g.ListView1.Items(1).Checked = True
-                                       Click(g, "戻　　る")
-                                   End Sub))
+                Use(Of k_group1)(Sub(g)
+                                     g.ListView1.Items(0).Checked = False
+                                     g.ListView1.Items(1).Checked = True
+                                     Click(g, "戻　　る")
+                                 End Sub))
         Answering(Sub() f.CmdUpdate.PerformClick(), "Yes", "OK")
         Assert.Equal({"1|山田次郎|糸島市|092-333-4444|糸島漁協|ﾔﾏﾀﾞ"}, Rows("SELECT * FROM t_購入者一覧 WHERE SEQ_購入者 = 1"))
         Assert.Equal({"1|2", "2|2"}, Rows("SELECT * FROM t_グループ登録リスト ORDER BY SEQ_購入者"))
@@ -158,10 +130,10 @@ Public Class PurchaserTests
         Assert.Equal("4|田中||古賀市|092-1|", Grid(list.gvList)(2))
         Dim text As String = Nothing
         Working(Sub() list.CmdPrint.PerformClick(),
-                Doing(Of K_view)(Sub(v)
-                                     text = v.ReportViewer1.Text
-                                     v.Close()
-                                 End Sub))
+                Use(Of K_view)(Sub(v)
+                                   text = v.ReportViewer1.Text
+                                   v.Close()
+                               End Sub))
         Assert.Equal({"1|1|山田太郎|ﾔﾏﾀﾞ|糸島市|092-333-4444|糸島漁協", "2|2|佐藤花子|ｻﾄｳ|宗像市|0940-11-2222|宗像漁協", "4|4|田中||古賀市|092-1|"}, Rows("SELECT * FROM p_購入者一覧"))
         Assert.Contains(String.Join(vbTab, {"Print SEQ", "SEQ_購入者", "氏名", "フリガナ", "所在地", "電話番号", "所属農林漁協等組合名"}) & Environment.NewLine &
                         String.Join(vbTab, {"1", "1", "山田太郎", "ﾔﾏﾀﾞ", "糸島市", "092-333-4444", "糸島漁協"}) & Environment.NewLine, text)
@@ -175,31 +147,26 @@ Public Class PurchaserTests
         Shown(K_List.DefInstance).CmdNew.PerformClick()
         Dim f As K_shinki = Shown(K_shinki.DefInstance)
         Dim taken As List(Of String) = Nothing
-        Dim seen As List(Of String) = Answering(
-            Sub() Working(Sub() Click(f, "グループ登録／解除"),
-                Doing(Of k_group1)(Sub(g)
-                                       g.ListView1.Items(1).Checked = True
-                                       Click(g, "グループ編集")
-                                   End Sub),
-                Doing(Of K_group0)(Sub(k)
-                                       k.tbox_touroku.Text = "福津"
-                                       k.btn_touroku.PerformClick()
-                                   End Sub),
-                Doing(Of K_group0)(Sub(k)
-                                       k.ListView1.Items(1).Checked = True
-                                       k.tbox_rename.Text = "宗像東"
-                                       k.btn_rename.PerformClick()
-                                   End Sub),
-                Doing(Of K_group0)(Sub(k)
-                                       k.ListView1.Items(0).Checked = True
-                                       k.btn_delete.PerformClick()
-                                   End Sub),
-                Doing(Of K_group0)(Sub(k) k.btn_back.PerformClick()),
-                Doing(Of k_group1)(Sub(g)
-                                       taken = g.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & i.SubItems(1).Text & i.Checked).ToList()
-                                       Click(g, "戻　　る")
-                                   End Sub)),
-            "OK", "OK", "Yes", "OK")
+        Dim seen As New List(Of String)
+        Working(Sub() Click(f, "グループ登録／解除"),
+            Use(Of k_group1)(Sub(g)
+                                 g.ListView1.Items(1).Checked = True
+                                 Click(g, "グループ編集")
+                             End Sub),
+            Use(Of K_group0)(Sub(k)
+                                 k.tbox_touroku.Text = "福津"
+                                 seen.AddRange(Answering(Sub() k.btn_touroku.PerformClick(), "OK"))
+                                 k.ListView1.Items(1).Checked = True
+                                 k.tbox_rename.Text = "宗像東"
+                                 seen.AddRange(Answering(Sub() k.btn_rename.PerformClick(), "OK"))
+                                 k.ListView1.Items(0).Checked = True
+                                 seen.AddRange(Answering(Sub() k.btn_delete.PerformClick(), "Yes", "OK"))
+                                 k.btn_back.PerformClick()
+                             End Sub),
+            Use(Of k_group1)(Sub(g)
+                                 taken = g.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & i.SubItems(1).Text & i.Checked).ToList()
+                                 Click(g, "戻　　る")
+                             End Sub))
         Assert.Equal(4, seen.Count)
         Assert.Equal({"2宗像東True", "3福津False"}, taken)
         Assert.Equal("宗像東", f.ListView1.Items.Cast(Of ListViewItem)().Single().SubItems(1).Text)
@@ -220,7 +187,7 @@ Public Class PurchaserTests
         Dim byName As Action(Of ListView) = Sub(l) GetType(ListView).GetMethod("OnColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(l, {New ColumnClickEventArgs(1)})
         Dim pairs As Func(Of ListView, String()) = Function(l) l.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & i.SubItems(1).Text & If(i.Checked, "*", "")).OrderBy(Function(p) p).ToArray()
         byName(f.ListView1)
-        TestSupport.Working(Sub() Click(f, "グループ登録／解除"),
+        Working(Sub() Click(f, "グループ登録／解除"),
             Use(Of k_group1)(Sub(g)
                                  g.ListView1.Items(0).Checked = True
                                  g.ListView1.Items(1).Checked = True
@@ -243,7 +210,7 @@ Public Class PurchaserTests
         Assert.Equal({"1糸島", "2宗像"}, pairs(f.ListView1))
 
         ' Every group checked and deleted: the list is left empty.
-        TestSupport.Working(Sub() Click(f, "グループ登録／解除"),
+        Working(Sub() Click(f, "グループ登録／解除"),
             Use(Of k_group1)(Sub(g) Click(g, "グループ編集")),
             Use(Of K_group0)(Sub(k)
                                  For Each i As ListViewItem In k.ListView1.Items
